@@ -10,3 +10,8 @@ Public Structure Downloader
     End Sub
 
 End Structure
+
+''' <summary>
+''' A site handler: reads the page at url and returns its VideoInfo.
+''' </summary>
+Public Delegate Function getInfo(ByVal url As String, ByVal from As FromType) As VideoInfo

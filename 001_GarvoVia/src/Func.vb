@@ -225,4 +225,47 @@ Module Func
 
         Return Format(HH, "00") & ":" & Format(MM, "00") & ":" & Format(SS, "00")
     End Function
+    ''' <summary>
+    ''' The body the page handlers share: fetches Url; an empty reply sets Status to ErrorMsg and a
+    ''' reply starting with "Exception" becomes the Status. For FromType.Download it reads the title
+    ''' with TitlePattern and, where ShowImage, the thumbnail with ImagePattern; then the stream link
+    ''' with VideoPattern, else Status is ErrorMsg.
+    ''' </summary>
+    Function GetPageInfo(ByVal Url As String, ByVal Type As FromType, ByVal TitlePattern As String, ByVal ImagePattern As String, ByVal VideoPattern As String) As VideoInfo
+        Dim VideoInfo As New VideoInfo
+        Try
+            Dim html As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
+            If html = "" Then
+                VideoInfo.Status = ErrorMsg
+                Return VideoInfo
+            End If
+            If html.StartsWith("Exception") Then
+                VideoInfo.Status = html
+                Return VideoInfo
+            End If
+            If Type = FromType.Download Then
+                Dim title As String = GetTitle(html, TitlePattern)
+                If title <> "" Then
+                    VideoInfo.VideoTitle = title
+                End If
+                If ShowImage = True Then
+                    Dim url_img As String = GetRegExp_Url(GetRegExp(html, ImagePattern))
+                    If url_img <> "" Then
+                        VideoInfo.VideoImageUrl = url_img
+                        VideoInfo.VideoImage = GetImage(url_img)
+                    End If
+                End If
+            End If
+            Dim VideoUrl As String = GetRegExp_Url(GetRegExp(html, VideoPattern))
+            If VideoUrl <> "" Then
+                VideoInfo.VideoFlvUrl = VideoUrl
+                Return VideoInfo
+            End If
+            VideoInfo.Status = ErrorMsg
+            Return VideoInfo
+        Catch ex As Exception
+            VideoInfo.Status = "Excepion:" + ex.Message
+            Return VideoInfo
+        End Try
+    End Function
 End Module

@@ -80,11 +80,11 @@ Public Class VideoSearch
             Dim Durl As String = ""
             ' Any other duration value adds no dur parameter.
             Select Case VideoDuration
-                Case SearchVideoDuration.ShortTime
+                Case SearchVideoDuration.[Short]
                     Durl = "&dur=1"
-                Case SearchVideoDuration.MiddleTime
+                Case SearchVideoDuration.Medium
                     Durl = "&dur=2"
-                Case SearchVideoDuration.LongTime
+                Case SearchVideoDuration.[Long]
                     Durl = "&dur=3"
             End Select
             link = link & Durl

@@ -26,7 +26,7 @@ Module video123
             Dim SecundaryIP As String = "", ImageURL As String = ""
             ' The reply is split on spaces and each name="value" attribute is read alone, so a
             ' value containing a space would be cut.
-            For Each str In str_xml.Split(" ")
+            For Each str As String In str_xml.Split(" ")
                 If str.StartsWith("MediaIP") Then mediaip = GetRegExp(str, """.*""").Replace("""", "")
                 If str.StartsWith("SecundaryIP") Then SecundaryIP = GetRegExp(str, """.*""").Replace("""", "")
                 If str.StartsWith("ImageURL") Then ImageURL = GetRegExp(str, """.*""").Replace("""", "")
