@@ -43,6 +43,14 @@ Public Class MyForm
         AddHandler Panel_Top.MouseDown, AddressOf frmMain_MouseDown
     End Sub
 
+    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            ismove = True
+            mouse_offset = New Point(MousePosition.X - _form.Left, MousePosition.Y - _form.Top)
+        Catch ex As Exception
+        End Try
+    End Sub
+
     Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseUp
         ismove = False
     End Sub

@@ -173,5 +173,13 @@ Public Class MyListviewItem
         _video_download.DownloadStop = True
     End Sub
 
+    ''' <summary>
+    ''' Runs the item's download off the UI thread.
+    ''' </summary>
+    Public Sub StartDownload()
+        Dim thread As Threading.Thread = New Threading.Thread(AddressOf _video_download.StartDownload)
+        thread.Start()
+    End Sub
+
 
 End Class

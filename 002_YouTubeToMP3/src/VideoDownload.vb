@@ -126,7 +126,7 @@ Public Class VideoDownload
             End If
 
            
-            Dim u2b As New GarvoVia.cYoutube(_downloadURL, GarvoVia.FromType.Youtube)
+            Dim u2b As New GarvoVia.cYoutube(_downloadURL, GarvoVia.FromType.Download)
             u2b.GetInfo()
             ' Any non-empty error message from the lookup counts as a failure, even if a URL was
             ' returned.
