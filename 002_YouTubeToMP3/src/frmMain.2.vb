@@ -17,6 +17,8 @@ Partial Public Class frmMain
         Me.CMS_Download = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.AddLocalFilesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Play_ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RemoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
@@ -152,10 +154,10 @@ Partial Public Class frmMain
         'CMS_Download
         '
         Me.CMS_Download.Font = New System.Drawing.Font("Tahoma", 8.25!)
-        Me.CMS_Download.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddLocalFilesToolStripMenuItem, Me.ToolStripSeparator1, Me.Play_ToolStripMenuItem, Me.RemoveToolStripMenuItem, Me.ToolStripMenuItem3, Me.ShowLogToolStripMenuItem, Me.OpenFolderToolStripMenuItem})
+        Me.CMS_Download.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddLocalFilesToolStripMenuItem, Me.ToolStripSeparator1, Me.StartToolStripMenuItem, Me.StopToolStripMenuItem, Me.Play_ToolStripMenuItem, Me.RemoveToolStripMenuItem, Me.ToolStripMenuItem3, Me.ShowLogToolStripMenuItem, Me.OpenFolderToolStripMenuItem})
         Me.CMS_Download.Name = "CMS_Download"
         Me.CMS_Download.ShowImageMargin = False
-        Me.CMS_Download.Size = New System.Drawing.Size(127, 126)
+        Me.CMS_Download.Size = New System.Drawing.Size(127, 170)
         '
         'AddLocalFilesToolStripMenuItem
         '
@@ -167,6 +169,18 @@ Partial Public Class frmMain
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(123, 6)
+        '
+        'StartToolStripMenuItem
+        '
+        Me.StartToolStripMenuItem.Name = "StartToolStripMenuItem"
+        Me.StartToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.StartToolStripMenuItem.Text = "Start"
+        '
+        'StopToolStripMenuItem
+        '
+        Me.StopToolStripMenuItem.Name = "StopToolStripMenuItem"
+        Me.StopToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.StopToolStripMenuItem.Text = "Stop"
         '
         'Play_ToolStripMenuItem
         '

@@ -84,11 +84,16 @@ Partial Public Class frmMain
 
 #Region "框体移动"
 
-    Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseDown
+        ismove = True
+        mouse_offset = New Point(MousePosition.X - Me.Left, MousePosition.Y - Me.Top)
+    End Sub
+
+    Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseUp
         ismove = False
     End Sub
 
-    Private Sub frmMain_MouseMove(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseMove
         Try
             If ismove AndAlso (e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right) Then
                 ' MousePosition is in screen coordinates. Subtracting the grab offset keeps the
@@ -147,12 +152,12 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub btnMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMin.Click
         Me.WindowState = FormWindowState.Minimized
         func.frmMain_Status = FrmMainStatus.min
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         If func.Config_AskWhenClose Then
             ' Cancel in the close dialog aborts closing entirely.
             If frmCloseAction.ShowDialog() = DialogResult.Cancel Then
@@ -173,37 +178,37 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Button images follow one scheme: suffix 1 on leave and release, 2 on hover, 3 while pressed.
     ''' </summary>
-    Private Sub btnMin_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnMin_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnMin.MouseDown
         btnMin.Image = My.Resources.main_mini3
 
     End Sub
 
-    Private Sub btnMin_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMin_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMin.MouseEnter
         btnMin.Image = My.Resources.main_mini2
     End Sub
 
-    Private Sub btnMin_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMin_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMin.MouseLeave
         btnMin.Image = My.Resources.main_mini1
     End Sub
 
-    Private Sub btnMin_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnMin_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnMin.MouseUp
 
         btnMin.Image = My.Resources.main_mini1
     End Sub
 
-    Private Sub btnClose_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnClose_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnClose.MouseDown
         btnClose.Image = My.Resources.main_max3
     End Sub
 
-    Private Sub btnClose_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.MouseEnter
         btnClose.Image = My.Resources.main_max2
     End Sub
 
-    Private Sub btnClose_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.MouseLeave
         btnClose.Image = My.Resources.main_max1
     End Sub
 
-    Private Sub btnClose_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnClose_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnClose.MouseUp
         btnClose.Image = My.Resources.main_max1
     End Sub
 
@@ -239,78 +244,78 @@ Partial Public Class frmMain
         btnVolumeDown.Image = My.Resources.volume_down1
     End Sub
 
-    Private Sub btnRemove_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRemove_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.MouseLeave
         btnRemove.Image = My.Resources.main_list_remove1
     End Sub
 
-    Private Sub btnRemove_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnRemove_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnRemove.MouseUp
         btnRemove.Image = My.Resources.main_list_remove1
     End Sub
 
-    Private Sub btnSearch_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnSearch_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnSearch.MouseDown
         btnSearch.Image = My.Resources.main_search_button23
     End Sub
 
     ''' <summary>
     ''' Search uses the same image for hover and press.
     ''' </summary>
-    Private Sub btnSearch_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.MouseEnter
         btnSearch.Image = My.Resources.main_search_button23
     End Sub
 
-    Private Sub btnSearch_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.MouseLeave
         btnSearch.Image = My.Resources.main_search_button1
     End Sub
 
-    Private Sub btnSearch_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnSearch_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnSearch.MouseUp
         btnSearch.Image = My.Resources.main_search_button1
     End Sub
 
-    Private Sub btnInfoClose_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnInfoClose_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnInfoClose.MouseDown
         btnInfoClose.Image = My.Resources.main_infobox_close3
     End Sub
 
-    Private Sub btnInfoClose_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnInfoClose_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfoClose.MouseEnter
         btnInfoClose.Image = My.Resources.main_infobox_close2
     End Sub
 
-    Private Sub btnInfoClose_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnInfoClose_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfoClose.MouseLeave
         btnInfoClose.Image = My.Resources.main_infobox_close1
     End Sub
 
-    Private Sub btnInfoClose_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnInfoClose_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnInfoClose.MouseUp
         btnInfoClose.Image = My.Resources.main_infobox_close1
     End Sub
 
-    Private Sub btnOptions_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnOptions_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOptions.MouseDown
         btnOptions.Image = My.Resources.main_options3
     End Sub
 
-    Private Sub btnOptions_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOptions_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOptions.MouseEnter
         btnOptions.Image = My.Resources.main_options2
     End Sub
 
-    Private Sub btnOptions_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOptions_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOptions.MouseLeave
         btnOptions.Image = My.Resources.main_options1
     End Sub
 
-    Private Sub btnOptions_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnOptions_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOptions.MouseUp
         btnOptions.Image = My.Resources.main_options1
     End Sub
 
-    Private Sub btnHelp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnHelp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnHelp.MouseDown
         btnHelp.Image = My.Resources.main_help3
     End Sub
 
-    Private Sub btnHelp_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHelp_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.MouseEnter
         btnHelp.Image = My.Resources.main_help2
     End Sub
 
-    Private Sub btnHelp_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHelp_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.MouseLeave
         btnHelp.Image = My.Resources.main_help1
     End Sub
 
-    Private Sub btnHelp_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnHelp_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnHelp.MouseUp
         btnHelp.Image = My.Resources.main_help1
     End Sub
 

@@ -59,7 +59,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Listview Download"
-    Private Sub txtURL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtURL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtURL.KeyDown
         If e.KeyCode = Keys.Enter Then
             Add_To_Download()
 
@@ -79,7 +79,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ListView_Search_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView_Search_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView_Search.DoubleClick
         AddToDownloadFromSearch()
     End Sub
 #End Region
@@ -135,7 +135,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Panel_Download_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel_Download_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_Download.Click
         If Panel_Volume.Visible Then
             Panel_Volume.Visible = False
         End If
@@ -199,7 +199,7 @@ Partial Public Class frmMain
 
         End Try
     End Sub
-    Private Sub ListView_Download_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView_Download_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView_Download.DoubleClick
         Play_When_Complete()
     End Sub
 
@@ -217,7 +217,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Only the first selected download decides whether Play is enabled.
     ''' </summary>
-    Private Sub CMS_Download_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CMS_Download_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CMS_Download.Opening
         With ListView_Download
             If .SelectedItems.Count = 0 Then
                 Play_ToolStripMenuItem.Enabled = False
@@ -248,7 +248,7 @@ Partial Public Class frmMain
         End With
     End Sub
 
-    Private Sub CMS_Search_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CMS_Search_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CMS_Search.Opening
         With ListView_Search
             If .SelectedItems.Count = 0 Then
                 AddToDownloadToolStripMenuItem.Enabled = False
