@@ -1,0 +1,8 @@
+#!/bin/sh
+# Stand-in for the converter ZenvitorConvert.dll that VideoConvert runs beside the exe with
+# ffmpeg's arguments: it hands on to Debian's ffmpeg. VideoConvert reads a failure from a line that
+# starts with "Could" or "Unknown", so a failed run ends with such a line.
+ffmpeg -nostdin "$@" && exit 0
+status=$?
+echo "Could not convert: ffmpeg exited with $status" >&2
+exit $status
