@@ -42,7 +42,7 @@ Public Module App
             StartWebStandIn()
             ' The tests start from the defaults, and save what they change in a folder of their own.
             IO.File.Delete(func.Config_FileName)
-            func.Config_ConvertPath = IO.Path.Combine(IO.Path.GetTempPath(), "ytmp3-tests-music")
+            func.Config_ConvertPath = IO.Path.Combine(IO.Path.GetTempPath(), "ytmp3-tests-" & Process.GetCurrentProcess().Id)
             Dim ui As New Thread(Sub()
                                      Main = YouTube_To_MP3.My.MyProject.Forms.frmMain
                                      AddHandler Main.Shown, Sub() Shown.Set()
