@@ -32,6 +32,7 @@ Public Class Form1
             VideoType.VideoImage = ytb.Video_Image
             VideoType.VideoTitle = ytb.Video_Title
             VideoType.VideoImageUrl = ytb.Video_ImageUrl
+            If ytb.Video_Error Then VideoType.VideoStatus = ytb.Video_Error_Message
         Else
             ' Fall back only when GetInfo left the flv address empty.
             If VideoType.VideoFlvUrl = "" Then
