@@ -90,7 +90,7 @@ Public Module App
                     Return f IsNot Nothing
                 End Function, GetType(T).Name & " did not open", seconds)
         Later(Sub() reply(f))
-        WaitFor(Function() Not f.Visible, GetType(T).Name & " did not close", seconds)
+        WaitFor(Function() Not f.Visible AndAlso Not f.Modal, GetType(T).Name & " did not close", seconds)
         Return f
     End Function
 End Module
