@@ -139,7 +139,7 @@ Module func
 
             ' Each default argument applies only when that key is absent from the file.
             AppID = ini.GetINI("Main", "ID", AppID, Config_FileName)
-            AppVersion = ini.GetINI("Main", "Version", "", Config_FileName)
+            AppVersion = ini.GetINI("Main", "Version", AppVersion, Config_FileName)
             Config_AskWhenClose = ini.GetINI("Main", "AskWhenClose", True, Config_FileName)
             Config_AppCloseToTray = ini.GetINI("Main", "CloseToTray", True, Config_FileName)
             Config_AppLanguage = ini.GetINI("Main", "Language", "English", Config_FileName)
