@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft.DirectX.AudioVideoPlayback, the audio device MyPlayer plays through. It
 ' makes no sound: it keeps the play state and position, and Duration is the file's real length,
-' read by Debian's ffprobe.
+' read by Debian's ffprobe (the program's Windows path given with slashes: MONO_IOMAP maps file
+' calls, not a process's arguments).
 Namespace Microsoft.DirectX.AudioVideoPlayback
     Public Enum SeekPositionFlags
         AbsolutePositioning = 1
@@ -17,7 +18,7 @@ Namespace Microsoft.DirectX.AudioVideoPlayback
 
         Public Sub New(ByVal fileName As String)
             If Not System.IO.File.Exists(fileName) Then Throw New System.IO.FileNotFoundException(fileName)
-            Dim info As New ProcessStartInfo("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & fileName & """")
+            Dim info As New ProcessStartInfo("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & fileName.Replace("\", "/") & """")
             info.UseShellExecute = False
             info.RedirectStandardOutput = True
             Using p As Process = Process.Start(info)
