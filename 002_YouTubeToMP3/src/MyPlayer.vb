@@ -141,7 +141,7 @@ Public Class MyPlayer
                 If (T Mod 3600 \ 60 < 0) Then
                     s = T
                 Else
-                    m = T Mod 3600 \ 60
+                    m = (T Mod 3600) \ 60
                     s = (T Mod 3600) Mod 60
                 End If
             End If
