@@ -233,12 +233,12 @@ Module func
 
 #Region "myMsg"
     ''' <summary>
-    ''' An empty prompt keeps the form's own text. Any exception is logged and the function returns
-    ''' False.
+    ''' Uses the form's default instance, which carries the language's texts, so an empty prompt
+    ''' keeps the text it last showed. Any exception is logged and the function returns False.
     ''' </summary>
     Public Function myMsgBoxYesNo(Optional ByVal Prompt As String = "") As Boolean
         Try
-            Dim fmr As New frmConfirmationYesNo
+            Dim fmr As frmConfirmationYesNo = frmConfirmationYesNo
             With fmr
                 If Prompt <> "" Then
                     .Prompt = Prompt
