@@ -40,6 +40,9 @@ Public Module App
             If Started Then Return
             Started = True
             StartWebStandIn()
+            ' The program runs its converter from Application.StartupPath, the test host's folder here.
+            Dim conv As String = IO.Path.Combine(Application.StartupPath, "ZenvitorConvert.dll"), built As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZenvitorConvert.dll")
+            If Not IO.File.Exists(conv) OrElse IO.File.ReadAllText(conv) <> IO.File.ReadAllText(built) Then IO.File.Copy(built, conv, True)
             ' The tests start from the defaults, and save what they change in a folder of their own.
             IO.File.Delete(func.Config_FileName)
             func.Config_ConvertPath = IO.Path.Combine(IO.Path.GetTempPath(), "ytmp3-tests-" & Process.GetCurrentProcess().Id)
@@ -52,6 +55,8 @@ Public Module App
             ui.IsBackground = True
             ui.Start()
             Assert.True(Shown.WaitOne(60000), "frmMain did not show")
+            ' The start's update check rewrites config.ini once, with AppDebug; the tests' writes must not cross it.
+            WaitFor(Function() ini.GetINI("Main", "AppDebug", "", func.Config_FileName) <> "", "the start's update check did not end")
         End SyncLock
     End Sub
 

@@ -59,10 +59,6 @@ Public Class MusicTests
 
     <Fact>
     Public Sub ADroppedFlvBecomesAudioInTheOutputFolderAndPlaysFromItsRow()
-        ' The program runs its converter from Application.StartupPath, which in the test host is the
-        ' host's folder: the built converter stand-in is put there.
-        Dim conv As String = Path.Combine(Application.StartupPath, "ZenvitorConvert.dll"), built As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZenvitorConvert.dll")
-        If Not File.Exists(conv) OrElse File.ReadAllText(conv) <> File.ReadAllText(built) Then File.Copy(built, conv, True)
         Dim ask As Boolean = func.Config_ConvertAdvDontAskMe
         func.Config_ConvertAdvDontAskMe = False
         Dim bad As String = Path.Combine(Dir, "bad.flv")

@@ -80,8 +80,6 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub TheUpdateCheckFollowsTheFeedsVersionAndDebugFlag()
-        ' The check frmMain's Shown started must be over before the feed changes under it.
-        WaitFor(Function() ini.GetINI("Main", "AppDebug", "", func.Config_FileName) <> "", "the start's update check did not end")
         Dim newer As New ProcessStartInfo("bash", "stubs/web-standin.sh") With {.WorkingDirectory = App.Root, .UseShellExecute = False, .RedirectStandardOutput = True}
         newer.EnvironmentVariables("PORT") = "8768"
         newer.EnvironmentVariables("APPID") = CStr(func.AppID + 1)

@@ -10,8 +10,6 @@ Public Class SettingsTests
 
     Public Sub New()
         App.Start()
-        ' The start's update check rewrites config.ini once, with AppDebug; a test's writes must not cross it.
-        WaitFor(Function() Saved("Main", "AppDebug") <> "", "the start's update check did not write config.ini")
         Before = IO.File.ReadAllText(func.Config_FileName)
     End Sub
 
@@ -62,9 +60,6 @@ Public Class SettingsTests
             Assert.Equal(7, adv.cbbFormats.Items.Count)
             Assert.Equal({"6", "48000", "Mono", "LIBVORBIS", "ogg", "True"}, {Saved("Convert", "DefaultIndex"), Saved("Convert", "AudioSampleRate"), Saved("Convert", "AudioChannels"), Saved("Convert", "AudioEncoder"), Saved("Convert", "ExtName"), Saved("Main", "AdvNotAsk")})
 
-            ' The program runs its converter from Application.StartupPath, the test host's folder here.
-            Dim conv As String = IO.Path.Combine(Application.StartupPath, "ZenvitorConvert.dll"), built As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZenvitorConvert.dll")
-            If Not IO.File.Exists(conv) OrElse IO.File.ReadAllText(conv) <> IO.File.ReadAllText(built) Then IO.File.Copy(built, conv, True)
             ' "Don't ask me again" is ticked, so only the unregistered note may come before the row.
             Dim rows As ListView.ListViewItemCollection = Main.ListView_Download.Items
             Dim n As Integer = OnUi(Function() rows.Count)
