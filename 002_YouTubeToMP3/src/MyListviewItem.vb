@@ -174,9 +174,10 @@ Public Class MyListviewItem
     End Sub
 
     ''' <summary>
-    ''' Runs the item's download off the UI thread.
+    ''' Runs the item's download off the UI thread, clearing an earlier stop request first.
     ''' </summary>
     Public Sub StartDownload()
+        _video_download.DownloadStop = False
         Dim thread As Threading.Thread = New Threading.Thread(AddressOf _video_download.StartDownload)
         thread.Start()
     End Sub
