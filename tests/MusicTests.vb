@@ -7,10 +7,11 @@ Public Class MusicTests
     Implements IDisposable
 
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "music7-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly SavedPath As String = func.Config_ConvertPath
+    Private ReadOnly SavedPath As String
 
     Public Sub New()
         App.Start()
+        SavedPath = func.Config_ConvertPath
         Directory.CreateDirectory(Dir)
         func.Config_ConvertPath = Dir
     End Sub
@@ -31,11 +32,11 @@ Public Class MusicTests
     ''' <summary>Opens the My music tab by its label, as a user does, and waits for the list to load.</summary>
     Private Sub OpenMyMusic()
         OnUi(Sub()
-                 Main.lblTotalCount.Text = ""
+                 Main.lblTotalSize.Text = ""
                  Raise(Main.lbl_tab_music, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                  Raise(Main.lbl_tab_music, "OnClick")
              End Sub)
-        WaitFor(Function() Main.lblTotalCount.Text <> "", "My music did not load")
+        WaitFor(Function() Main.lblTotalSize.Text <> "", "My music did not load")
     End Sub
 
     Private Sub Choose(ByVal ParamArray names() As String)
