@@ -110,16 +110,21 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub TheHelpMenuShowsAboutWithNameAndVersionAndItsLinksLeaveTheProgramRunning()
+    Public Sub TheHelpMenuShowsAboutWithNameAndVersionAndHomePageAndOpenFolderReachTheOpener()
         Dim back = Opened(Sub() Main.AboutToolStripMenuItem.PerformClick())
         Dim about As frmAbout = Answer(Of frmAbout)(Sub(f) Raise(f.btnOK, "OnClick"))
         Assert.True(back.WaitOne(30000))
         Assert.Equal("YouTube To MP3" & vbCrLf & "V1.4.1(Build 03/18/2011)" & vbCrLf & "Copyright 2007-2011", OnUi(Function() about.lblApp.Text))
+        ' The opener stand-in is found in the current folder and logs beside itself.
+        Dim log As String = IO.Path.Combine(Environment.CurrentDirectory, "xdg-open.log")
+        IO.File.Delete(log)
         OnUi(Sub()
                  Main.HomePageToolStripMenuItem.PerformClick()
-                 Main.CommunityToolStripMenuItem.PerformClick()
+                 Main.OpenFolderToolStripMenuItem.PerformClick()
              End Sub)
-        Assert.True(OnUi(Function() Main.Visible))
+        WaitFor(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllLines(log).Length = 2, "the opener was not asked twice")
+        Assert.Contains("opener stand-in asked to open: " & func.AppWebsite, IO.File.ReadAllLines(log))
+        Assert.Contains("opener stand-in asked to open: " & func.Config_ConvertPath.Replace("\", "/"), IO.File.ReadAllLines(log))
     End Sub
 
     <Fact>

@@ -91,7 +91,8 @@ Module func
     ''' </summary>
     Public Function OpenWeb(ByVal url As String) As Boolean
         Try
-            System.Diagnostics.Process.Start(url)
+            ' Under Mono the shell start does not hand the target on; the desktop's opener is started with it.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & url & """") Else System.Diagnostics.Process.Start(url)
             Return True
         Catch ex As Exception
             Return False
@@ -101,7 +102,7 @@ Module func
 
     Public Function OpenFolder(ByVal path As String) As Boolean
         Try
-            System.Diagnostics.Process.Start(path)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & path & """") Else System.Diagnostics.Process.Start(path)
             Return True
         Catch ex As Exception
             Return False
