@@ -72,6 +72,10 @@ Public Class MusicTests
         OnUi(Sub()
                  row.Selected = True
                  Raise(Main.CMS_Download, "OnOpening", New CancelEventArgs())
+                 ' A local file's row has no download: Stop and Start leave it as it is.
+                 Main.StopToolStripMenuItem.PerformClick()
+                 Main.StartToolStripMenuItem.PerformClick()
+                 Assert.Equal({Lang.sComplete, "Complete"}, {row.SubItems(2).Text, row.ConvertStatus.ToString()})
                  Main.Play_ToolStripMenuItem.PerformClick()
                  Assert.EndsWith("tone.mp3", Main.MyPlayer1.FullName)
                  Assert.Equal("tone.mp3", Main.ListView_MyMusic.SelectedItems(0).Text)

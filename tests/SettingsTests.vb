@@ -136,8 +136,8 @@ Public Class SettingsTests
             Assert.Equal(Lang.Language, menu.Select(Function(m) m.Text))
             Assert.All(menu, Sub(m) Assert.NotNull(m.Image))
             Assert.Equal({False, True}, {menu(0).Checked, menu(1).Checked})
-            Assert.Equal({t("tabDownload"), t("listFileName"), t("oText") & "...", t("o1"), "French"},
-                         OnUi(Function() New String() {Main.lbl_tab_download.Text, Main.ListView_Download.Columns(1).Text, Main.OptionsToolStripMenuItem.Text, YouTube_To_MP3.My.MyProject.Forms.frmOptions.cb_Download_RemoveAsk.Text, Saved("Main", "Language")}))
+            Assert.Equal({t("tabDownload"), t("listFileName"), t("oText") & "...", t("o1"), t("mAbout"), "French"},
+                         OnUi(Function() New String() {Main.lbl_tab_download.Text, Main.ListView_Download.Columns(1).Text, Main.OptionsToolStripMenuItem.Text, YouTube_To_MP3.My.MyProject.Forms.frmOptions.cb_Download_RemoveAsk.Text, YouTube_To_MP3.My.MyProject.Forms.frmAbout.MyForm1.Title, Saved("Main", "Language")}))
 
             ' The confirmation a removal asks for speaks French too; No keeps the row.
             OnUi(Sub() Main.ListView_Download.Items.Add(row).Selected = True)

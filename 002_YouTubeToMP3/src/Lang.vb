@@ -483,6 +483,7 @@ Module Lang
             With frmAbout
                 .Text = mAbout
                 .Label1.Text = mAbout
+                .MyForm1.Title = mAbout
             End With
 
             With frmUnregNote

@@ -159,7 +159,7 @@ Public Class MyListviewItem
     End Sub
 
     ''' <summary>
-    ''' Conversion-only row with no VideoDownload, so StopDownload throws on it.
+    ''' Conversion-only row with no VideoDownload; StopDownload and StartDownload leave it as it is.
     ''' </summary>
     Public Sub New(ByVal video_title As String)
         Me.SubItems.Add(Me.Title)
@@ -170,6 +170,7 @@ Public Class MyListviewItem
     End Sub
 
     Public Sub StopDownload()
+        If _video_download Is Nothing Then Exit Sub
         _video_download.DownloadStop = True
     End Sub
 
@@ -177,6 +178,7 @@ Public Class MyListviewItem
     ''' Runs the item's download off the UI thread, clearing an earlier stop request first.
     ''' </summary>
     Public Sub StartDownload()
+        If _video_download Is Nothing Then Exit Sub
         _video_download.DownloadStop = False
         Dim thread As Threading.Thread = New Threading.Thread(AddressOf _video_download.StartDownload)
         thread.Start()
