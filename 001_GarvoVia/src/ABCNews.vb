@@ -6,7 +6,7 @@ Module ABCNews
     Public Function GetInfo(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim videoinfo As New VideoInfo
         Try
-            If Not Url.StartsWith("http://") Then
+            If Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://") Then
                 Url = "http://" & Url
             End If
 

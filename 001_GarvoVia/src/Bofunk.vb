@@ -13,6 +13,12 @@ Module Bofunk
             End If
 
             Dim sVid As String = ""
+            Dim VideoImageUrl As String = GetRegExp(strContent, "thumb.*http.*jpg").Replace("'", "")
+            If VideoImageUrl <> "" Then
+                VideoImageUrl = VideoImageUrl.Substring(VideoImageUrl.IndexOf("=") + 1).Trim()
+                sVid = VideoImageUrl.Substring(VideoImageUrl.LastIndexOf("/") + 1)
+                sVid = IO.Path.GetFileNameWithoutExtension(sVid)
+            End If
 
             If Type = FromType.Download Then
                 Dim VideoTitle As String = GetTitle(strContent, "<title>.*</title>")
@@ -20,15 +26,9 @@ Module Bofunk
                     V.VideoTitle = VideoTitle
                 End If
 
-                If ShowImage Then
-                    Dim VideoImageUrl As String = GetRegExp(strContent, "thumb.*http.*jpg").Replace("'", "")
-                    If VideoImageUrl <> "" Then
-                        VideoImageUrl = VideoImageUrl.Substring(VideoImageUrl.IndexOf("=") + 1).Trim()
-                        V.VideoImageUrl = VideoImageUrl
-                        V.VideoImage = GetImage(VideoImageUrl)
-                        sVid = VideoImageUrl.Substring(VideoImageUrl.LastIndexOf("/") + 1)
-                        sVid = IO.Path.GetFileNameWithoutExtension(sVid)
-                    End If
+                If ShowImage AndAlso VideoImageUrl <> "" Then
+                    V.VideoImageUrl = VideoImageUrl
+                    V.VideoImage = GetImage(VideoImageUrl)
                 End If
             End If
 

@@ -30,7 +30,7 @@ Module BullshitWorld
                 End If
             End If
 
-            strFlvUrl = "http://www.bullshitworld.com" & strFlvUrl
+            If strFlvUrl <> "" Then strFlvUrl = "http://www.bullshitworld.com" & strFlvUrl
 
             If strFlvUrl <> "" Then
                 V.VideoFlvUrl = strFlvUrl.Trim()

@@ -4,7 +4,7 @@ Module Gb13
                                  Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim info As VideoInfo = New VideoInfo()
         Try
-            If Not Url.StartsWith("http://") Then
+            If Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://") Then
                 Url = "http://" + Url
             End If
             Dim ini_content As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")

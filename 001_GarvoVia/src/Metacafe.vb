@@ -3,10 +3,9 @@ Module Metacafe
         Dim info As VideoInfo = New VideoInfo()
         Try
             Dim ini_content As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
-            ' The status is set here without returning, so the steps below still run on the same
-            ' reply.
             If (ini_content = "" Or ini_content.Contains("ErrMsg")) Then
                 info.Status = ErrorMsg
+                Return info
             End If
             If (ini_content.StartsWith("Exception")) Then
                 info.Status = ini_content

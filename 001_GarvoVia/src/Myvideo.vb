@@ -29,7 +29,7 @@ Module Myvideo
             ' The video address is derived from the thumbnail address: everything from "thumbs" on
             ' becomes the id plus ".flv". For example, ".../thumbs/5454184_120x90.jpg" turns into
             ' ".../5454184.flv".
-            imgurl = imgurl.Replace(Func.GetRegExp(imgurl, "thumbs.*"), Id & ".flv")
+            If (imgurl <> "") Then imgurl = imgurl.Replace(Func.GetRegExp(imgurl, "thumbs.*"), Id & ".flv")
             If (Type = FromType.Download) Then
                 ' Every "-" and ";" is removed from the title, not only the separators around the
                 ' site name.

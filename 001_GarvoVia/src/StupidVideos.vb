@@ -34,7 +34,7 @@ Module StupidVideos
             ''''''''''''''''获取所有视频信息'''''''''''''''''
             strSend = EasyHttp.Send(strXmlUrl, "", EasyHttp.HTTPMethod.HTTP_GET, "").Replace("&", "")
             ''''''''''''''''解析XML'''''''''''''''''
-            Dim ms As New MemoryStream(System.Text.Encoding.Default.GetBytes(strSend))
+            Dim ms As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(strSend))
             Dim XmlDoc As New XmlDocument
             ' With no resolver, Load fetches no external DTDs or entities.
             XmlDoc.XmlResolver = Nothing

@@ -50,6 +50,7 @@ Module TF1
             End With
             Dim hwrp As HttpWebResponse = CType(req.GetResponse(), HttpWebResponse)
             watxml = hwrp.ResponseUri.ToString()
+            hwrp.Close()
             If (watxml = "") Then
                 info.Status = Func.ErrorMsg
                 Return info

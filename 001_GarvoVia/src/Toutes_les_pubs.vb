@@ -6,7 +6,7 @@ Module Toutes_les_pubs
     Function GetInfo(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim INI As New VideoInfo
         Try
-            If Not Url.StartsWith("http://") Then Url = "http://" & Url
+            If Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://") Then Url = "http://" & Url
             Dim Html = Send(Url, "", HTTPMethod.HTTP_GET, "")
             If Html = "" Then
                 INI.Status = ErrorMsg

@@ -25,9 +25,9 @@ Module TubeLand
                     VideoInfo.VideoTitle = title
                 End If
                 If ShowImage = True Then
-                    ' Url must contain "?", or Substring throws and the catch turns it into an
-                    ' exception status. For example, .../abc.php?x=1 gives VideoId abc.
-                    VideoId = Url.Substring(0, Url.LastIndexOf("?"))
+                    ' Any query part is cut off first. For example, .../abc.php?x=1 gives VideoId
+                    ' abc.
+                    VideoId = If(Url.Contains("?"), Url.Substring(0, Url.LastIndexOf("?")), Url)
                     VideoId = VideoId.Substring(VideoId.LastIndexOf("/") + 1).Replace(".php", "").Trim
                     HtmlImg = GetRegExp(html, "img.*src.*/videos/thumbs.*" + VideoId + ".jpg")
                     url_img = GetRegExp(HtmlImg, "/.*jpg")

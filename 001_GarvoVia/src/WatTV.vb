@@ -31,7 +31,7 @@ Module WatTV
             '<div class="player" data-url="http://www.wat.tv/video/eMissions/e-LE_GROS_BISOUNOURS-106111_2/&autoStart=yes&fl=9.0.115">
 
             '<link rel="shorturl" href="http://www.wat.tv/video/166517ktp/">
-            Dim shorturl = GetRegExp(Html, "shorturl.*""").Replace("""", "")
+            Dim shorturl = GetRegExp(Html, "shorturl.*""").Replace("""", "").TrimEnd("/"c)
             Dim shortxxx = ""
             If shorturl <> "" Then
                 shortxxx = shorturl.Substring(shorturl.LastIndexOf("/") + 1)

@@ -62,8 +62,8 @@ Module Wideo
             ' A missing message or token element throws, and the catch sets the status.
             Dim p_a_t = xn("player_app_token").InnerText.Trim
             ' host_url is sent already percent-encoded and ends with the first seven characters of
-            ' vid. A shorter vid throws.
-            Dim data_getStreamURL = "appToken=" & p_a_t & "&sig=" & vid & "&mode=internal&host%5Furl=http%3A%2F%2Fwww%2Ewideo%2Efr%2Fvideo%2F" & vid.Substring(0, 7)
+            ' vid, or all of a shorter vid.
+            Dim data_getStreamURL = "appToken=" & p_a_t & "&sig=" & vid & "&mode=internal&host%5Furl=http%3A%2F%2Fwww%2Ewideo%2Efr%2Fvideo%2F" & Left(vid, 7)
             Html = Send("http://api.kewego.com/video/getStreamURL/", data_getStreamURL, HTTPMethod.HTTP_POST, "")
 
             ' The same document is reused, and Load replaces its previous content.

@@ -27,6 +27,7 @@ Module XTube
                     Exit For
                 End If
             Next
+            webRes.Close()
             ' A relative Location is made absolute with the site host. A response without Location
             ' keeps the original Url.
             If Not Url.StartsWith("http") Then Url = "http://www.xtube.com" & Url

@@ -71,7 +71,7 @@ Module Xvideos_XNXX
             Catch ex As Exception
             End Try
             If UrlVideoInfo <> "" Then
-                VideoInfo.VideoFlvUrl = UrlDecode(UrlVideoInfo)
+                VideoInfo.VideoFlvUrl = UrlVideoInfo
                 Return VideoInfo
             End If
 

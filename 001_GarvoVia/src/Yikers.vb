@@ -9,6 +9,14 @@ Module Yikers
         Dim vi As New VideoInfo
         Try
             Dim strSend As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
+            If strSend = "" Then
+                vi.Status = Func.ErrorMsg
+                Return vi
+            End If
+            If strSend.StartsWith("Exception") Then
+                vi.Status = strSend
+                Return vi
+            End If
             ' The cid in the page is URL-encoded. After decoding, the value is cut at "&" and
             ' "cid=" is removed. For example, "cid=ab12&x=1" becomes "ab12".
             Dim VideoID As String = Func.UrlDecode(Func.GetRegExp(strSend, "cid.*%"))

@@ -93,7 +93,7 @@ Public Class cYoutube
     ''' </summary>
     Public Sub GetInfo()
         Try
-            If Not url.StartsWith("http://") Then
+            If Not url.StartsWith("http://") AndAlso Not url.StartsWith("https://") Then
                 url = "http://" + url
             End If
             Dim wc As New WebClient

@@ -12,7 +12,7 @@ Module ehow
     Public Function GetInfo(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim info As New VideoInfo
         Try
-            If Not Url.StartsWith("http://") Then
+            If Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://") Then
                 Url = "http://" + Url
             End If
             Dim result As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
@@ -40,7 +40,7 @@ Module ehow
                         ' gives id "abc123", and the page is then searched for a jpg URL
                         ' containing it.
                         Dim id As String = link.Substring(link.LastIndexOf("/") + 1).Trim
-                        id = id.Substring(0, id.LastIndexOf(".")).Trim
+                        If id.Contains(".") Then id = id.Substring(0, id.LastIndexOf(".")).Trim
                         image = GetRegExp(result, "http.*" & id & ".*jpg")
                     End If
                     If image <> "" Then

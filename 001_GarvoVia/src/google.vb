@@ -29,9 +29,8 @@ Module Google
             Next
             regxImg = UrlDecode(GetRegExp(tmpStr, "thumbnailUrl.*'")).Replace("'", "").Replace("thumbnailUrl\x3d", "")
             If (regxImg <> "") Then
-                ' The image address ends at the first backslash. If there is none, Substring
-                ' throws and the Catch turns that into an exception status.
-                regxImg = regxImg.Substring(0, regxImg.IndexOf("\"))
+                ' The image address ends at the first backslash, if there is one.
+                If regxImg.Contains("\") Then regxImg = regxImg.Substring(0, regxImg.IndexOf("\"))
                 info.VideoImageUrl = regxImg
                 info.VideoImage = GetImage(regxImg)
             End If

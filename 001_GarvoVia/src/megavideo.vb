@@ -31,7 +31,8 @@ Module Megavideo
 
             If (video_url = "") Then
                 ' When the helper gives nothing, a second service is asked with the full page
-                ' address. An empty or exception reply ends the routine here.
+                ' address. An empty or exception reply ends the routine here; any other reply is
+                ' taken as the video address.
                 Dim reponseContent As String = EasyHttp.Send("http://www.videosupport.example/support/videohelp/get_megavideo.php?file=" + Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
                 If (reponseContent = "") Then
                     info.Status = ErrorMsg
@@ -40,6 +41,7 @@ Module Megavideo
                     info.Status = reponseContent
                     Return info
                 End If
+                video_url = reponseContent
             End If
 
             If (Type = FromType.Download) Then

@@ -4,7 +4,7 @@ Module Min5
                                  Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim info As VideoInfo = New VideoInfo()
         Try
-            If Not Url.StartsWith("http://") Then
+            If Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://") Then
                 Url = "http://" + Url
             End If
             Dim ini_content As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
@@ -45,9 +45,9 @@ Module Min5
                 If (ShowImage) Then
                     ' The thumbnail is taken from the rest of the line after videothumbnail, not
                     ' from the split pairs.
-                    imageUrl = GetRegExp_Url(GetRegExp(ini_content, "videothumbnail.*http.*"))
+                    imageUrl = UrlDecode(GetRegExp_Url(GetRegExp(ini_content, "videothumbnail.*http.*")))
                     If (imageUrl <> "") Then
-                        info.VideoImageUrl = UrlDecode(imageUrl)
+                        info.VideoImageUrl = imageUrl
                         info.VideoImage = GetImage(imageUrl)
                     End If
                 End If

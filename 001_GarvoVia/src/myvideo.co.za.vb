@@ -4,7 +4,7 @@ Module myvideo_co_za
         Dim result As String, html As String
         Dim title As String, imgurl As String
         Try
-            If (Not Url.StartsWith("http://")) Then
+            If (Not Url.StartsWith("http://") AndAlso Not Url.StartsWith("https://")) Then
                 Url = "http://" & Url
             End If
             html = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")

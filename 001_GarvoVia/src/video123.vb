@@ -35,10 +35,11 @@ Module video123
             ' "/123/123456.flv". An ID shorter than three throws and ends in the catch.
             Dim sg = vmID.Substring(0, 3)
             Dim Flv = ""
-            ' MediaIP is preferred. SecundaryIP is used only when MediaIP is missing.
+            ' MediaIP is preferred. SecundaryIP is used only when MediaIP is missing; with
+            ' neither, no address is built.
             If mediaip <> "" Then
                 Flv = "http://" & mediaip & "/" & sg & "/" & vmID & ".flv"
-            Else
+            ElseIf SecundaryIP <> "" Then
                 Flv = "http://" & SecundaryIP & "/" & sg & "/" & vmID & ".flv"
             End If
             If Type = FromType.Download Then
