@@ -18,6 +18,7 @@ mk "Morning Piano Tone" 320x240 20 440 navy
 mk "Evening Violin Tone" 1280x720 20 660 maroon
 mk "Ocean Drum Loop" 320x240 20 110 teal
 mk "Long Night Drone" 160x120 300 220 black
+mk "Café Bell Chime" 160x120 20 880 olive
 exe=$here/WebStandIn/bin/Debug/net48/WebStandIn.exe
 [ "$exe" -nt "$here/WebStandIn/Program.vb" ] || dotnet build -nologo -v q "$here/WebStandIn" >&2
 up() { curl -s -o /dev/null --max-time 5 "http://127.0.0.1:$PORT/"; }

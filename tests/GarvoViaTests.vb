@@ -40,6 +40,8 @@ Public Class SiteRecognitionTests
         Assert.Equal("http://example.org/nothing", g.VideoUrl)
         Assert.Equal("kept", g.VideoTitle)
         Assert.Equal("http://kept/flv", g.VideoFlvUrl)
+        g.GetInfo("https://example.org/nothing")
+        Assert.Equal("https://example.org/nothing", g.VideoUrl)
     End Sub
 
 End Class

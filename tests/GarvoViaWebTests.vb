@@ -7,8 +7,6 @@ Public Class GarvoViaWebTests
 
     Shared Sub New()
         App.StartWebStandIn()
-        ' As GarvoVia's App.config does: GetImage leaves each thumbnail's response open.
-        ServicePointManager.DefaultConnectionLimit = 100
     End Sub
 
     <Fact>
@@ -21,6 +19,10 @@ Public Class GarvoViaWebTests
         Assert.NotNull(y.Video_Image)
         Assert.Equal("http://www.youtube.com/videoplayback?id=" & Violin & "&itag=35&quality=large", y.Video_Url_FLV)
         Assert.Equal("http://www.youtube.com/videoplayback?id=" & Violin & "&itag=22&quality=hd720", y.Video_Url_MP4)
+        ' The page writes the title's é as an HTML entity.
+        Dim chime As New cYoutube("www.youtube.com/watch?v=YvqZ5DRv9kt")
+        chime.GetInfo()
+        Assert.Equal("Café Bell Chime", chime.Video_Title)
     End Sub
 
     <Fact>
@@ -52,6 +54,18 @@ Public Class GarvoViaWebTests
         Assert.Equal("http://www.tube8.com/media/190x143/" & Piano & ".jpg", g.VideoImageUrl)
         Assert.NotNull(g.VideoImage)
         Assert.Equal("http://www.tube8.com/media/" & Piano & ".flv", g.VideoFlvUrl)
+        ' Two connections through the proxy, as by default: a response left open would stall the third lookup.
+        Dim sp As ServicePoint = ServicePointManager.FindServicePoint(New Uri(g.VideoImageUrl), WebRequest.DefaultWebProxy), limit As Integer = sp.ConnectionLimit
+        sp.ConnectionLimit = 2
+        Dim lookups As New Threading.Thread(Sub()
+                                                For i = 1 To 3
+                                                    g.GetInfo("http://www.tube8.com/x/" & Piano & "/")
+                                                Next
+                                            End Sub) With {.IsBackground = True}
+        lookups.Start()
+        Dim done As Boolean = lookups.Join(30000)
+        sp.ConnectionLimit = limit
+        Assert.True(done, "the third lookup stalled")
     End Sub
 
     <Fact>
@@ -75,6 +89,7 @@ Public Class GarvoViaWebTests
         Assert.Equal(2, s.TotalResults)
         Assert.Equal(VideoSearch.SearchStatusCode.ContinueSearch, s.StatusCode)
         Assert.Equal(Drone, s.YouTube_StartSearch("one", 1, SearchVideoQualityType.AnyQuality, SearchVideoDuration.Medium).Single().Link)
+        Assert.Equal("Café Bell Chime", s.YouTube_StartSearch("chime").Single().Title)
     End Sub
 
     <Fact>

@@ -62,9 +62,9 @@ Public Class EasyHttp
         End With
 
         'Put the PostData into the Request
-        If (Method = HTTPMethod.HTTP_POST) AndAlso (PostData <> "") AndAlso (ContentType = "") Then
-            ' Reached only for a POST with non-empty data and an empty ContentType argument.
-            ContentType = "application/x-www-form-urlencoded"
+        If (Method = HTTPMethod.HTTP_POST) AndAlso (PostData <> "") Then
+            ' Reached only for a POST with non-empty data; with no ContentType given, it is a form.
+            If ContentType = "" Then ContentType = "application/x-www-form-urlencoded"
             Dim bytes As Byte() = System.Text.Encoding.ASCII.GetBytes(PostData)
 
             With request
@@ -97,6 +97,7 @@ Public Class EasyHttp
         Catch ex As WebException
             ' Only a WebException becomes text here. Any other exception reaches the caller.
             result = "Exception:" & ex.Message
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             Return result
         Finally
             If Not sr Is Nothing Then sr.Close()

@@ -15,9 +15,9 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Clear earlier results so a failed run does not show old ones.
         PictureBox1.Image = Nothing : rtbFlv.Clear : rtbPic.Clear : rtbTitle.Clear()
+        lblProgress.Text = "获取中..."
         Dim T As New Threading.Thread(AddressOf LoadVideo)
         T.Start()
-        lblProgress.Text = "获取中..."
     End Sub
 
     Private Sub LoadVideo()

@@ -133,14 +133,17 @@ Module Func
     End Function
 
     ''' <summary>
-    ''' Returns Nothing on any failure. The response stream is left open, which Image.FromStream
-    ''' needs for as long as the image is used.
+    ''' Returns Nothing on any failure. The image is read into memory, which Image.FromStream
+    ''' needs for as long as the image is used, and the response is closed.
     ''' </summary>
     Public Function GetImage(ByVal url As String) As System.Drawing.Image
         Try
             Dim request As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
             Dim webResponse As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
-            Dim b = System.Drawing.Image.FromStream(webResponse.GetResponseStream)
+            Dim data As New System.IO.MemoryStream
+            webResponse.GetResponseStream.CopyTo(data)
+            webResponse.Close()
+            Dim b = System.Drawing.Image.FromStream(data)
             Return b
         Catch ex As Exception
             Return Nothing

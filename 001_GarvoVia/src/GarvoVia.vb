@@ -197,7 +197,7 @@ Public Class GarvoVia
     ''' properties. A null url throws at ToLower, and nothing here catches it.
     ''' </summary>
     Public Sub GetInfo(ByVal url As String, Optional ByVal from As FromType = FromType.Download)
-        If Not url.ToLower().Contains("http://") Then
+        If Not url.ToLower().Contains("http://") AndAlso Not url.ToLower().Contains("https://") Then
             url = "http://" & url
         End If
         ' VideoUrl, VideoFrom and VideoType are set before dispatch. They change even when the
@@ -632,8 +632,8 @@ Public Class GarvoVia
         Else
             TypeStr = "mp4"
         End If
-        ' The url is appended to the form body exactly as given.
-        Data = "VideoUrl=" + url + "&VideoType=" + TypeStr + "&Company=Zenvitor"
+        ' The url is form-encoded into the body, so its own query stays one field.
+        Data = "VideoUrl=" + System.Web.HttpUtility.UrlEncode(url) + "&VideoType=" + TypeStr + "&Company=Zenvitor"
         Dim httpString As String = EasyHttp.Send(PhpUrl, Data, EasyHttp.HTTPMethod.HTTP_POST, "")
         ' A reply that starts with "Exception" counts as a failed attempt, giving up to three
         ' attempts in all. The third reply is returned even if it also starts with "Exception", so

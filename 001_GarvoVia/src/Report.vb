@@ -318,12 +318,12 @@ Public Class Report
 
 
     ''' <summary>
-    ''' Returns the server reply, EasyHttp's "Exception:" text, or the exception text. Values are
-    ''' joined as they are, so a value containing '&amp;' or '=' changes how the form fields split.
+    ''' Returns the server reply, EasyHttp's "Exception:" text, or the exception text. Text values
+    ''' are form-encoded, so a value containing '&amp;' or '=' stays one field.
     ''' </summary>
     Public Function ReportToDB() As String
         Try
-            Dim baseurl As String = "http://www.vendor.example/support/ProductInstall.php" '正式服务器
+            Dim baseurl As String = "https://www.vendor.example/support/ProductInstall.php" '正式服务器
 
             _AppExitTime = Now
 
@@ -339,7 +339,7 @@ Public Class Report
 
             Dim ConvertTrimCrop As String = _ReportConvert_TrimCount & "," & _ReportConvert_CropCount
 
-            Dim parameter As String = "ProductName=" & _AppName & "&UserID=" & UID & "&UserEmail=" & 用户的邮件 & "&AppVersion=" & _AppVersion & "&AppDuration=" & AppDuration & "&WebStatistics=" & WebStatistics & "&DownloadStatistics=" & DownloadStatistics & "&FailedURL=" & _ReportDownload_FailedURL & "&ConvertStatistics=" & ConvertStatistics & "&ConvertFormat=" & _ReportConvert_Format & "&ConvertTrimCrop=" & ConvertTrimCrop & "&SearchKey=" & _ReportSearchKey
+            Dim parameter As String = "ProductName=" & System.Web.HttpUtility.UrlEncode(_AppName) & "&UserID=" & UID & "&UserEmail=" & System.Web.HttpUtility.UrlEncode(用户的邮件) & "&AppVersion=" & System.Web.HttpUtility.UrlEncode(_AppVersion) & "&AppDuration=" & AppDuration & "&WebStatistics=" & WebStatistics & "&DownloadStatistics=" & DownloadStatistics & "&FailedURL=" & System.Web.HttpUtility.UrlEncode(_ReportDownload_FailedURL) & "&ConvertStatistics=" & ConvertStatistics & "&ConvertFormat=" & System.Web.HttpUtility.UrlEncode(_ReportConvert_Format) & "&ConvertTrimCrop=" & ConvertTrimCrop & "&SearchKey=" & System.Web.HttpUtility.UrlEncode(_ReportSearchKey)
 
             Dim PostData As String = EasyHttp.Send(baseurl, parameter, EasyHttp.HTTPMethod.HTTP_POST)
 

@@ -58,9 +58,9 @@ Public Class VideoSearch
     ''' 
     Public Function YouTube_StartSearch(ByVal SearchKey As String, Optional ByVal StartIndex As Integer = 1, Optional ByVal VideoQuality As SearchVideoQualityType = SearchVideoQualityType.AnyQuality, Optional ByVal VideoDuration As SearchVideoDuration = SearchVideoDuration.Any) As SearchInfo()
         Try
-            ' Spaces become "+" so the key fits into the query string, e.g. "cat video" becomes
+            ' The key is form-encoded to fit into the query string, e.g. "cat video" becomes
             ' "cat+video".
-            SearchKey = SearchKey.Replace(" ", "+")
+            SearchKey = System.Web.HttpUtility.UrlEncode(SearchKey)
 
 
             '得到xml
@@ -99,7 +99,7 @@ Public Class VideoSearch
             End If
 
             '得到xml,下面加载xml
-            Dim strmX As New MemoryStream(System.Text.Encoding.ASCII.GetBytes(xml))
+            Dim strmX As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(xml))
             Dim xdoc As New XmlDocument()
             ' With no resolver, loading the feed does not fetch external DTDs or entities.
             xdoc.XmlResolver = Nothing
@@ -129,8 +129,8 @@ Public Class VideoSearch
 
             For Each xmnode As XmlNode In xmlnodelist
                 ' The array grows by one slot per item. Because i only moves on after a full
-                ' parse, a failed item's slot is reused, and a failure on the last item leaves an
-                ' unfilled SearchInfo at the end.
+                ' parse, a failed item's slot is reused, and an unfilled last slot is cut off after
+                ' the loop.
                 ReDim Preserve Info(i)
 
                 Info(i) = New SearchInfo
@@ -151,11 +151,10 @@ Public Class VideoSearch
 
                     Dim vurl As String = Func.UrlDecode(xmnode.SelectSingleNode("media:group/media:player/attribute::url", medianamespacemgr).Value)
                     With Info(i)
-                        ' This keeps the text between the first "=" and the next "&", e.g.
-                        ' "watch?v=abc123&x=1" gives "abc123". With no "&" it throws and the item
-                        ' is skipped.
+                        ' This keeps the text between the first "=" and the next "&", if any, e.g.
+                        ' "watch?v=abc123&x=1" gives "abc123".
                         vurl = vurl.Substring(vurl.IndexOf("=") + 1)
-                        vurl = vurl.Substring(0, vurl.IndexOf("&"))
+                        If vurl.Contains("&") Then vurl = vurl.Substring(0, vurl.IndexOf("&"))
                         .Link = vurl
                         .ImageUrl = iurl
                         .Title = t
@@ -170,6 +169,7 @@ Public Class VideoSearch
                     Dim a As String = ex.ToString
                 End Try
             Next
+            ReDim Preserve Info(i - 1)
 
 
             StatusCode = SearchStatusCode.ContinueSearch
@@ -180,6 +180,7 @@ Public Class VideoSearch
 
         Catch ex As Exception
             Dim t As String = ex.ToString
+            StatusCode = SearchStatusCode.Exception
             Return Nothing
         End Try
     End Function

@@ -215,19 +215,19 @@ Public Class cYoutube
     End Sub
 
     ''' <summary>
-    ''' Returns "" on any failure. It takes the text after the last "=" of the meta title tag, and
-    ''' tries og:title only when that gives "". With no "=", LastIndexOf gives -1 and the whole
-    ''' match is kept.
+    ''' Returns "" on any failure. It takes the text after the last "=" of the meta title tag, HTML
+    ''' entities decoded, and tries og:title only when that gives "". With no "=", LastIndexOf
+    ''' gives -1 and the whole match is kept.
     ''' </summary>
     Private Function getYouTubeTitle(ByVal result As String) As String
         '	获取标题
         Try
             Dim vidoName As String = ""
             vidoName = GetRegExp(result, "meta.*name=.title.*content=.*""").Replace("""", "")
-            vidoName = 过滤非法字符(vidoName.Substring(vidoName.LastIndexOf("=") + 1))
+            vidoName = 过滤非法字符(System.Web.HttpUtility.HtmlDecode(vidoName.Substring(vidoName.LastIndexOf("=") + 1)))
             If vidoName = "" Then
                 vidoName = GetRegExp(result, "property=""og:title"".*content="".*""").Replace("""", "")
-                vidoName = 过滤非法字符(vidoName.Substring(vidoName.LastIndexOf("=") + 1))
+                vidoName = 过滤非法字符(System.Web.HttpUtility.HtmlDecode(vidoName.Substring(vidoName.LastIndexOf("=") + 1)))
             End If
 
             Return vidoName
