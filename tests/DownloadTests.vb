@@ -67,6 +67,7 @@ Public Class DownloadTests
     <Fact>
     Public Sub WordsInTheSearchTabListExactlyTheMatchingTitles()
         Assert.Equal({"Evening Violin Tone", "Morning Piano Tone"}, Search(Main.txtSearchKey, "tone"))
+        Assert.Equal({"Café Bell Chime"}, Search(Main.txtSearchKey, "chime"))
     End Sub
 
     <Fact>

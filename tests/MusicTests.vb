@@ -79,6 +79,10 @@ Public Class MusicTests
                  Main.Play_ToolStripMenuItem.PerformClick()
                  Assert.EndsWith("tone.mp3", Main.MyPlayer1.FullName)
                  Assert.Equal("tone.mp3", Main.ListView_MyMusic.SelectedItems(0).Text)
+                 row.Selected = False
+                 badRow.Selected = True
+                 Raise(Main.CMS_Download, "OnOpening", New CancelEventArgs())
+                 Assert.False(Main.Play_ToolStripMenuItem.Enabled)
                  Main.ListView_Download.Items.Remove(row)
                  Main.ListView_Download.Items.Remove(badRow)
              End Sub)
@@ -107,6 +111,12 @@ Public Class MusicTests
             Assert.Equal(Path.GetFileNameWithoutExtension(name) & ".mp3", shown)
             Assert.Equal({shown}, Directory.GetFiles(Dir).Select(Function(f) Path.GetFileName(f)))
         Next
+        ' Onto an existing file the rename fails, and the row keeps its name and path.
+        File.WriteAllText(Path.Combine(Dir, "taken.mp3"), "")
+        OnUi(Sub()
+                 Raise(Main.ListView_MyMusic, "OnAfterLabelEdit", New LabelEditEventArgs(0, "taken"))
+                 Assert.Equal({"air.mp3", Path.Combine(Dir, "air.mp3")}, {Main.ListView_MyMusic.Items(0).Text, CStr(Main.ListView_MyMusic.Items(0).Tag)})
+             End Sub)
     End Sub
 
     <Fact>
@@ -161,7 +171,7 @@ Public Class MusicTests
     End Sub
 
     <Fact>
-    Public Sub PreviousFromTheThirdTrackPlaysTheSecond()
+    Public Sub PreviousFromTheThirdTrackPlaysTheSecondAndFromTheFirstTheFirstAgain()
         Dim second As String = Tone("2.mp3")
         Tone("1.mp3")
         Tone("3.mp3")
@@ -176,6 +186,13 @@ Public Class MusicTests
                  Assert.Equal(1, Main.MyPlayer1.Listview_SelectIndex)
                  Assert.Equal(second, Main.MyPlayer1.FullName)
              End Sub)
+        Choose("1.mp3")
+        OnUi(Sub()
+                 Raise(Main.ListView_MyMusic, "OnDoubleClick")
+                 Raise(Main.MyPlayer1.btnPlayPre, "OnClick")
+             End Sub)
+        WaitFor(Function() Main.MyPlayer1._isPlaying, "the first track did not start again", 5)
+        OnUi(Sub() Assert.Equal(0, Main.MyPlayer1.Listview_SelectIndex))
     End Sub
 
 End Class

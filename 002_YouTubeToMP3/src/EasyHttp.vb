@@ -27,11 +27,11 @@ Public Class EasyHttp
         End With
 
         If Method = HTTPMethod.HTTP_POST Then
-            ' A body is written only when PostData is non-empty and no ContentType was given.
-            ' Passing a ContentType sends no body.
-            If PostData <> "" AndAlso ContentType = "" Then
+            ' A body is written only when PostData is non-empty; with no ContentType given, it
+            ' is sent as a form.
+            If PostData <> "" Then
 
-                ContentType = "application/x-www-form-urlencoded"
+                If ContentType = "" Then ContentType = "application/x-www-form-urlencoded"
                 ' ASCII encoding turns non-ASCII characters into '?', so PostData should already
                 ' be URL-encoded.
                 bytes = enc.GetBytes(PostData)
@@ -62,6 +62,7 @@ Public Class EasyHttp
 
         Catch ex As Net.WebException
             strError = "Exception:" & ex.Message
+            If ex.Response IsNot Nothing Then ex.Response.Close()
         Finally
             If sr IsNot Nothing Then sr.Close()
         End Try

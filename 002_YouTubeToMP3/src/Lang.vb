@@ -313,11 +313,11 @@ Module Lang
                 End If
                 .btnRemove.Left = .llAddLocalFile.Left + .llAddLocalFile.Width + 5
                 .llRemove.Left = .btnRemove.Left + .btnRemove.Width
-                If .btnRemove.Width > 100 Then
-                    .btnRemove.AutoSize = False
-                    .btnRemove.Width = 100
+                If .llRemove.Width > 100 Then
+                    .llRemove.AutoSize = False
+                    .llRemove.Width = 100
                 Else
-                    .btnRemove.AutoSize = True
+                    .llRemove.AutoSize = True
                 End If
 
                 If .btnOpenConvertFolder.Width > 100 Then
@@ -497,7 +497,7 @@ Module Lang
                 .btnOrder.Title = btnOrder
                 .btnReg.Title = btnRegister
 
-                ChangeButtohPosition(frmReg, .btnLater, .btnOrder, .btnReg)
+                ChangeButtohPosition(frmUnregNote, .btnLater, .btnOrder, .btnReg)
             End With
         Catch ex As Exception
             ' On failure the error is only logged. Fields read before the failure keep their new

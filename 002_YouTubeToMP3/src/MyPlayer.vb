@@ -77,7 +77,9 @@ Public Class MyPlayer
                 hasAudio = True
                 CurrentPlay_FullName = FullName
             Catch ex As Exception
+                ' A file the player cannot open is not played.
                 Log(ex.ToString, True)
+                Return
             End Try
             ' Duration is in seconds; storing it in a Long gives the whole-second Maximum that
             ' Timer1 counts up to.
@@ -380,8 +382,9 @@ Public Class MyPlayer
     Public Sub PrePlay()
         ' Subtracts two because StopPlay then starts Timer_Loop, which loads the item after
         ' Listview_SelectIndex, so the net move is one step back; for example index 3 becomes 1
-        ' and Timer_Loop loads item 2.
-        Listview_SelectIndex -= 2
+        ' and Timer_Loop loads item 2. From the first item it stops at -1, so item 0 plays again;
+        ' with no track loaded, StopPlay does nothing and the index stays.
+        If (myAudio IsNot Nothing) Then Listview_SelectIndex = Math.Max(Listview_SelectIndex - 2, -1)
         StopPlay()
     End Sub
     Private Sub btnPlayPre_Click(sender As Object, e As EventArgs) Handles btnPlayPre.Click

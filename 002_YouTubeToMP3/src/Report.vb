@@ -70,7 +70,7 @@ Public Class Report
 
 
     Public Function StartReport(userEmail As String) As Boolean
-        Dim Uri As String = "http://www.vendor.example/support/ProductInstall_V2.php"
+        Dim Uri As String = "https://www.vendor.example/support/ProductInstall_V2.php"
         ' base64_encoder calls Trim on its argument, so a Nothing e-mail is replaced with an empty
         ' string first.
         If userEmail Is Nothing Then
@@ -131,8 +131,9 @@ Public Class Report
         ' caller.
         newStream = THERequest.GetRequestStream
 
-        newStream.Write(parmArray, 0, parmArray.Length)
-        newStream.Close()
+        Using newStream
+            newStream.Write(parmArray, 0, parmArray.Length)
+        End Using
 
 
         Try
@@ -148,6 +149,7 @@ Public Class Report
             End If
 
         Catch ex As WebException
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             Return False
 
         Finally

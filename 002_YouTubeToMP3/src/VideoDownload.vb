@@ -208,6 +208,7 @@ Public Class VideoDownload
             Catch ex As IO.IOException
                 Show_Download_Log(ex.Message)
                 ShowStatus(DownloadStatus.Error)
+                ReadFromRes.Close()
                 Exit Sub
             End Try
 

@@ -229,6 +229,8 @@ Partial Public Class frmMain
                 Dim lvitem As MyListviewItem = .SelectedItems.Item(0)
                 If lvitem.ConvertStatus = ConvertStatus.Complete Then
                     Play_ToolStripMenuItem.Enabled = True
+                Else
+                    Play_ToolStripMenuItem.Enabled = False
                 End If
             End If
         End With
@@ -358,6 +360,9 @@ Partial Public Class frmMain
         reg20 = HKLM.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v2.0.50727", False)
         reg30 = HKLM.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v3.0", False)
         reg35 = HKLM.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v3.5", False)
+        For Each k In {reg20, reg30, reg35}
+            If k IsNot Nothing Then k.Close()
+        Next
         If reg20 Is Nothing And reg30 Is Nothing And reg35 Is Nothing Then
             Return False
         Else
