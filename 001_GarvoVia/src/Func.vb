@@ -151,8 +151,8 @@ Module Func
     End Function
 
     Function GetStream(ByVal Content As String) As System.IO.Stream
-        ' Characters outside ASCII are written as '?'.
-        Dim stream As System.IO.Stream = New System.IO.MemoryStream(System.Text.Encoding.ASCII.GetBytes(Content))
+        ' Written as UTF-8, so characters outside ASCII are kept.
+        Dim stream As System.IO.Stream = New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(Content))
         Return stream
     End Function
 

@@ -43,7 +43,7 @@ Module Yahoo
 
             Dim xmlContent As String = EasyHttp.Send(url2, "", EasyHttp.HTTPMethod.HTTP_GET, "")
 
-            Dim ms As New MemoryStream(System.Text.Encoding.Default.GetBytes(xmlContent))
+            Dim ms As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(xmlContent))
             Dim xml As New XmlDocument
             ' Without a resolver, the loader does not fetch external DTDs or entities named in the
             ' playlist.

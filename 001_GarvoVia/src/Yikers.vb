@@ -35,7 +35,7 @@ Module Yikers
             End If
 
             ''''''''''''''''解析XML'''''''''''''''''
-            Dim ms As New MemoryStream(System.Text.Encoding.Default.GetBytes(strSend))
+            Dim ms As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(strSend))
             Dim XmlDoc As New XmlDocument
             ' With no resolver, Load fetches no external DTDs or entities.
             XmlDoc.XmlResolver = Nothing

@@ -149,6 +149,7 @@ Public Class VideoDownload
             Try
                 FileRes = FileReq.GetResponse()
             Catch ex As System.Net.WebException
+                If ex.Response IsNot Nothing Then ex.Response.Close()
                 Show_Download_Log(errmsg)
                 Show_Download_Log(ex.Message)
                 ShowStatus(DownloadStatus.Error)
