@@ -34,7 +34,6 @@ Public Class EasyHttp
     ''' <returns></returns>
     Public Shared Function Send(ByVal URL As String, Optional ByVal PostData As String = "", Optional ByVal Method As HTTPMethod = HTTPMethod.HTTP_GET, Optional ByVal ContentType As String = "") As String
 
-        Dim result As String
         Dim request As HttpWebRequest = DirectCast(WebRequest.Create(URL), HttpWebRequest)
         ' Turns off the "Expect: 100-continue" handshake, so a POST body is sent with the headers
         ' instead of waiting for an interim reply.
@@ -47,8 +46,6 @@ Public Class EasyHttp
         Dim requestStream As Stream = Nothing
         Dim content As String = Nothing
 
-        Dim cookies As New CookieContainer()
-
         ' 设置请求
         With request
             ' Drops the five-character "HTTP_" prefix from the enum name, so HTTP_GET gives "GET"
@@ -57,7 +54,6 @@ Public Class EasyHttp
             ' POST/GET
             .UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; SV1; .NET CLR 1.1.4322)"
             request.CookieContainer = New CookieContainer()
-            cookies = request.CookieContainer
 
         End With
 
@@ -79,8 +75,7 @@ Public Class EasyHttp
                 requestStream.Write(bytes, 0, bytes.Length)
                 requestStream.Close()
             Catch ex As Exception
-                result = "Exception:" & ex.Message
-                Return result
+                Return "Exception:" & ex.Message
             Finally
                 If requestStream IsNot Nothing Then requestStream.Close()
             End Try
@@ -96,14 +91,12 @@ Public Class EasyHttp
 
         Catch ex As WebException
             ' Only a WebException becomes text here. Any other exception reaches the caller.
-            result = "Exception:" & ex.Message
             If ex.Response IsNot Nothing Then ex.Response.Close()
-            Return result
+            Return "Exception:" & ex.Message
         Finally
             If Not sr Is Nothing Then sr.Close()
         End Try
-        result = content
-        Return result
+        Return content
 
     End Function
 
@@ -120,10 +113,7 @@ Public Class EasyHttp
             .UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; SV1; .NET CLR 1.1.4322)"
         End With
 
-        Dim reply As HttpWebResponse = Nothing
-
-        reply = DirectCast(CType(request.GetResponse(), HttpWebResponse), HttpWebResponse)
-        Return reply
+        Return DirectCast(request.GetResponse(), HttpWebResponse)
     End Function
 
 End Class

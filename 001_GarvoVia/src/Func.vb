@@ -143,8 +143,7 @@ Module Func
             Dim data As New System.IO.MemoryStream
             webResponse.GetResponseStream.CopyTo(data)
             webResponse.Close()
-            Dim b = System.Drawing.Image.FromStream(data)
-            Return b
+            Return System.Drawing.Image.FromStream(data)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -152,8 +151,7 @@ Module Func
 
     Function GetStream(ByVal Content As String) As System.IO.Stream
         ' Written as UTF-8, so characters outside ASCII are kept.
-        Dim stream As System.IO.Stream = New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(Content))
-        Return stream
+        Return New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(Content))
     End Function
 
 

@@ -341,9 +341,7 @@ Public Class Report
 
             Dim parameter As String = "ProductName=" & System.Web.HttpUtility.UrlEncode(_AppName) & "&UserID=" & UID & "&UserEmail=" & System.Web.HttpUtility.UrlEncode(用户的邮件) & "&AppVersion=" & System.Web.HttpUtility.UrlEncode(_AppVersion) & "&AppDuration=" & AppDuration & "&WebStatistics=" & WebStatistics & "&DownloadStatistics=" & DownloadStatistics & "&FailedURL=" & System.Web.HttpUtility.UrlEncode(_ReportDownload_FailedURL) & "&ConvertStatistics=" & ConvertStatistics & "&ConvertFormat=" & System.Web.HttpUtility.UrlEncode(_ReportConvert_Format) & "&ConvertTrimCrop=" & ConvertTrimCrop & "&SearchKey=" & System.Web.HttpUtility.UrlEncode(_ReportSearchKey)
 
-            Dim PostData As String = EasyHttp.Send(baseurl, parameter, EasyHttp.HTTPMethod.HTTP_POST)
-
-            Return PostData
+            Return EasyHttp.Send(baseurl, parameter, EasyHttp.HTTPMethod.HTTP_POST)
         Catch ex As Exception
             Return ex.ToString
         End Try

@@ -164,9 +164,6 @@ Public Class VideoSearch
                     End With
                     i += 1
                 Catch ex As Exception
-
-
-                    Dim a As String = ex.ToString
                 End Try
             Next
             ReDim Preserve Info(i - 1)
@@ -179,7 +176,6 @@ Public Class VideoSearch
 
 
         Catch ex As Exception
-            Dim t As String = ex.ToString
             StatusCode = SearchStatusCode.Exception
             Return Nothing
         End Try

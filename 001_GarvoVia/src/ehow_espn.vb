@@ -205,7 +205,7 @@ Module ESPNVideo
 
 
             Dim link As String = ""
-            Dim asset As XmlElement = CType(item.Item("asseturl"), XmlElement)
+            Dim asset As XmlElement = item.Item("asseturl")
             ' The "high" attribute is preferred over the element text.
             If asset.HasAttribute("high") Then
                 link = asset.Attributes("high").Value.Trim
