@@ -10,7 +10,7 @@ Public Class Form1
 
 #Region " 属性窗体 "
 
-    Dim VideoType As New GarvoVia
+    Dim Video As New GarvoVia
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Clear earlier results so a failed run does not show old ones.
@@ -22,28 +22,28 @@ Public Class Form1
 
     Private Sub LoadVideo()
         ' A new instance per run, so nothing carries over from the previous link.
-        Dim VideoType As New GarvoVia
-        VideoType.VideoUrl = TextBox1.Text
-        VideoType.GetInfo(TextBox1.Text, FromType.Download)
-        If VideoType.VideoType = SupportVideoType.Youtube Then
+        Dim Video As New GarvoVia
+        Video.VideoUrl = TextBox1.Text
+        Video.GetInfo(TextBox1.Text, FromType.Download)
+        If Video.VideoType = SupportVideoType.Youtube Then
             Dim ytb As New cYoutube(TextBox1.Text.Trim, FromType.Download)
             ytb.GetInfo()
-            VideoType.VideoFlvUrl = ytb.Video_Url_FLV
-            VideoType.VideoImage = ytb.Video_Image
-            VideoType.VideoTitle = ytb.Video_Title
-            VideoType.VideoImageUrl = ytb.Video_ImageUrl
-            If ytb.Video_Error Then VideoType.VideoStatus = ytb.Video_Error_Message
+            Video.VideoFlvUrl = ytb.Video_Url_FLV
+            Video.VideoImage = ytb.Video_Image
+            Video.VideoTitle = ytb.Video_Title
+            Video.VideoImageUrl = ytb.Video_ImageUrl
+            If ytb.Video_Error Then Video.VideoStatus = ytb.Video_Error_Message
         Else
             ' Fall back only when GetInfo left the flv address empty.
-            If VideoType.VideoFlvUrl = "" Then
-                VideoType.VideoFlvUrl = VideoType.YouTube_GetUrl(VideoType.VideoUrl, YouTubeVideoType.flv)
+            If Video.VideoFlvUrl = "" Then
+                Video.VideoFlvUrl = Video.YouTube_GetUrl(Video.VideoUrl, YouTubeVideoType.flv)
             End If
         End If
 
-        PictureBox1.Image = VideoType.VideoImage : rtbFlv.Text = VideoType.VideoFlvUrl : rtbPic.Text = VideoType.VideoImageUrl
-        rtbTitle.Text = VideoType.VideoTitle : lblProgress.Text = "完成"
+        PictureBox1.Image = Video.VideoImage : rtbFlv.Text = Video.VideoFlvUrl : rtbPic.Text = Video.VideoImageUrl
+        rtbTitle.Text = Video.VideoTitle : lblProgress.Text = "完成"
         ' A non-empty status replaces the "完成" set just above.
-        If VideoType.VideoStatus <> "" Then
+        If Video.VideoStatus <> "" Then
             lblProgress.Text = "获取失败"
         End If
     End Sub
@@ -57,8 +57,8 @@ Public Class Form1
             .BeginUpdate()
             .Items.Clear()
             Dim i As Int16
-            For i = 0 To UBound(VideoType.SupportVideo)
-                .Items.Add(VideoType.SupportVideo(i))
+            For i = 0 To UBound(Video.SupportVideo)
+                .Items.Add(Video.SupportVideo(i))
             Next i
             ' SupportVideo needs at least one entry, or setting index 0 throws.
             .SelectedIndex = 0

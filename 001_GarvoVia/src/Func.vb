@@ -74,11 +74,10 @@ Module Func
         Try
             ' [\s\S] lets the title span lines. The pattern is greedy, so with several title tags
             ' it runs to the last "</title>".
-            Dim Resule = GetRegExp(HtmlSource, "<title>([\s\S]*)</title>")
+            Dim TitleTag = GetRegExp(HtmlSource, "<title>([\s\S]*)</title>")
             ' After tags are stripped, the text is kept from its first word character to the end
             ' of that line.
-            Resule = 过滤非法字符(GetRegExp(RemoveHtmlTags(Resule), "\w.*")).Trim
-            Return Resule
+            Return 过滤非法字符(GetRegExp(RemoveHtmlTags(TitleTag), "\w.*")).Trim
         Catch ex As Exception
             Return ""
         End Try
@@ -169,15 +168,15 @@ Module Func
     End Function
 
     Public Function GetRegExp_Url(ByVal result As String) As String
-        Dim RegExp As String = ""
+        Dim Found As String = ""
         ' The last character class accepts '&', 'a', 'm', 'p' and ';' among its characters. The
         ' method returns the first URL-like match, or "".
         Dim RexStr = "[a-zA-Z]{3,}://[a-zA-Z0-9\.\-]+/*[a-zA-Z0-9/\\%_.-]*\?*[a-zA-Z0-9/\\%_.=&amp;]*"
         For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(result, RexStr)
-            RegExp = m.Value.Trim
+            Found = m.Value.Trim
             Exit For
         Next
-        Return RegExp
+        Return Found
 
     End Function
 

@@ -138,12 +138,12 @@ Public Class VideoSearch
                     Dim t As String = xmnode("title").InnerText.Trim
                     ' This strips tag text from the title, e.g. "<b>cat</b> clip" becomes "cat
                     ' clip".
-                    Dim h As MatchCollection = Regex.Matches(t, "<[^> ]*>")
-                    For Each item As Match In h
-                        Dim s1 As String = item.Value.Trim
-                        t = t.Replace(s1, "").Trim
+                    Dim tags As MatchCollection = Regex.Matches(t, "<[^> ]*>")
+                    For Each item As Match In tags
+                        Dim tag As String = item.Value.Trim
+                        t = t.Replace(tag, "").Trim
                     Next
-                    Dim t1 As String = xmnode("pubDate").InnerText.Trim
+                    Dim pubDate As String = xmnode("pubDate").InnerText.Trim
                     Dim iurl As String = xmnode.SelectSingleNode("media:group/media:thumbnail/attribute::url", medianamespacemgr).Value
 
                     Dim des As String = ClearHtmlCode(xmnode.SelectSingleNode("media:group/media:description", medianamespacemgr).InnerText)
@@ -159,7 +159,7 @@ Public Class VideoSearch
                         .ImageUrl = iurl
                         .Title = t
                         .Desc = des
-                        .PubDate = t1
+                        .PubDate = pubDate
 
                     End With
                     i += 1

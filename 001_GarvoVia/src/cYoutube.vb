@@ -243,10 +243,10 @@ Public Class cYoutube
         Try
 
             Dim str As String = "%7Chttp.*%7Chttp"
-            Dim aa As String = GetRegExp(result, str).Replace("%7C", "|")
+            Dim joinedUrls As String = GetRegExp(result, str).Replace("%7C", "|")
 
             Dim firsturl As String = ""
-            Dim urls As String() = aa.Split("|")
+            Dim urls As String() = joinedUrls.Split("|")
             For Each link As String In urls
                 If link.StartsWith("http") Then
                     firsturl = link
