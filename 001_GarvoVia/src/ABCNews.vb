@@ -34,11 +34,11 @@ Module ABCNews
             Dim vedeo As String = ""
             Dim img As String = ""
             For Each nd As Xml.XmlNode In nodelist
-                Dim ss As Xml.XmlNode = nd.SelectSingleNode("video")
+                Dim videoNode As Xml.XmlNode = nd.SelectSingleNode("video")
                 ' Only the matching clip is read; if none matches, vedeo stays empty and Status
                 ' gets ErrorMsg.
-                If id = ss.Attributes("id").Value.Trim Then
-                    vedeo = ss.Attributes("progurl").Value.Trim
+                If id = videoNode.Attributes("id").Value.Trim Then
+                    vedeo = videoNode.Attributes("progurl").Value.Trim
                     title = 过滤非法字符(nd.Attributes("title").Value.Trim)
                     img = nd.Attributes("image").Value.Trim
                     Exit For

@@ -6,24 +6,24 @@ Module AkilliTV
     Public Function getURL(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim videoinfo As New VideoInfo
         Try
-            Dim flvtempurl As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
-            If flvtempurl = "" Then
+            Dim html As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
+            If html = "" Then
                 videoinfo.Status = ErrorMsg
                 Return videoinfo
-            ElseIf flvtempurl.StartsWith("Exception") Then
-                videoinfo.Status = flvtempurl
+            ElseIf html.StartsWith("Exception") Then
+                videoinfo.Status = html
                 Return videoinfo
             End If
 
             ' Here title and thumbnail are filled whatever Type is.
-            Dim title As String = CStr(GetTitle2(flvtempurl))
+            Dim title As String = CStr(GetTitle2(html))
             If Not title = "" Then
                 videoinfo.VideoTitle = title
             End If
 
             ' The character class ends the match at the first character outside it, such as a
             ' quote or space.
-            Dim xmlurl As String = GetRegExp(flvtempurl, "URLX=[\:\/\?\&\;\w\.\=\-]*").Replace("URLX=", "").Replace("&sh=0", "&0").Trim
+            Dim xmlurl As String = GetRegExp(html, "URLX=[\:\/\?\&\;\w\.\=\-]*").Replace("URLX=", "").Replace("&sh=0", "&0").Trim
 
             Dim xmlstr As String = EasyHttp.Send(xmlurl, "", EasyHttp.HTTPMethod.HTTP_GET, "")
 

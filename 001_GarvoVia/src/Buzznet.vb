@@ -20,9 +20,9 @@ Module Buzznet
                 Dim id As String = ""
                 ' With no numeric segment id stays empty, and the thumbnail pattern then matches
                 ' the first http…jpg text.
-                For Each uu As String In urllist
-                    If IsNumeric(uu) Then
-                        id = uu
+                For Each part As String In urllist
+                    If IsNumeric(part) Then
+                        id = part
                         Exit For
                     End If
                 Next

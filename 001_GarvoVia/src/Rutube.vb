@@ -1,7 +1,7 @@
 Module Rutube
     Public Function getURL_Rutube(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
         Dim info As New VideoInfo()
-        Dim urlFlv As String, html As String, title As String, regexp As String, imgurl As String
+        Dim urlFlv As String, html As String, title As String, playMovieLine As String, imgurl As String
         Try
             html = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
             If (html = "") Then
@@ -21,11 +21,11 @@ Module Rutube
             End If
             ' The video and thumbnail addresses both come from one playMovie line, which must hold
             ' "file=" before "image=". If that line does not match, both stay empty.
-            regexp = Func.GetRegExp(html, "playMovie.*file=.*image=.*jpg")
+            playMovieLine = Func.GetRegExp(html, "playMovie.*file=.*image=.*jpg")
             ' The first pass keeps "file=http...flv", and the second pass trims it to the part
             ' starting at "http".
-            urlFlv = Func.GetRegExp(Func.GetRegExp(regexp, "file=http.*flv"), "http.*flv")
-            imgurl = Func.GetRegExp(Func.GetRegExp(regexp, "image=http.*jpg"), "http.*jpg")
+            urlFlv = Func.GetRegExp(Func.GetRegExp(playMovieLine, "file=http.*flv"), "http.*flv")
+            imgurl = Func.GetRegExp(Func.GetRegExp(playMovieLine, "image=http.*jpg"), "http.*jpg")
             ' Only ShowImage controls the thumbnail here; Type is not checked, unlike for the
             ' title.
             If Func.ShowImage Then

@@ -2,7 +2,7 @@ Imports System.IO
 
 Module TubeThumbs
     Function GetInfo(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
-        Dim VideoUrl, html, html_conf, UrlITo As String
+        Dim VideoUrl, html, html_conf, UrlConf As String
         Dim VideoInfo As New VideoInfo
 
         Try
@@ -21,8 +21,8 @@ Module TubeThumbs
             ' The page holds only the address of a config document. The thumbnail and video
             ' address are read from that second download, so it is fetched before the Download
             ' branch.
-            UrlITo = GetRegExp_Url(GetRegExp(html, "so.addVariable.*file.*'").Replace("'", ""))
-            html_conf = EasyHttp.Send(UrlITo, "", EasyHttp.HTTPMethod.HTTP_GET, "")
+            UrlConf = GetRegExp_Url(GetRegExp(html, "so.addVariable.*file.*'").Replace("'", ""))
+            html_conf = EasyHttp.Send(UrlConf, "", EasyHttp.HTTPMethod.HTTP_GET, "")
 
             If Type = FromType.Download Then
                 Dim title, url_img As String

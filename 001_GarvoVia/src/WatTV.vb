@@ -20,10 +20,10 @@ Module WatTV
             If Type = FromType.Download Then
                 If ShowImage Then
                     'image_src" href="http://videos.wat.tv/thumbnails/eMissions/eM-LE_GROS_BISOUNOURS-106111_2.jpg" />
-                    Dim RegExp = GetRegExp_Url(GetRegExp(Html, "image_src.*jpg.*"))
-                    If RegExp <> "" Then
-                        INI.VideoImageUrl = RegExp
-                        INI.VideoImage = Getimage(RegExp)
+                    Dim ImageUrl = GetRegExp_Url(GetRegExp(Html, "image_src.*jpg.*"))
+                    If ImageUrl <> "" Then
+                        INI.VideoImageUrl = ImageUrl
+                        INI.VideoImage = Getimage(ImageUrl)
                     End If
                 End If
                 If Name <> "" Then INI.VideoTitle = Name
@@ -32,15 +32,15 @@ Module WatTV
 
             '<link rel="shorturl" href="http://www.wat.tv/video/166517ktp/">
             Dim shorturl = GetRegExp(Html, "shorturl.*""").Replace("""", "").TrimEnd("/"c)
-            Dim shortxxx = ""
+            Dim shortId = ""
             If shorturl <> "" Then
-                shortxxx = shorturl.Substring(shorturl.LastIndexOf("/") + 1)
+                shortId = shorturl.Substring(shorturl.LastIndexOf("/") + 1)
             Else
                 INI.Status = ErrorMsg
                 Return INI
             End If
             'http://www.wat.tv/interface/contentv2/166517ktp
-            Html = Send("http://www.wat.tv/interface/contentv2/" & shortxxx, "", HTTPMethod.HTTP_GET, "")
+            Html = Send("http://www.wat.tv/interface/contentv2/" & shortId, "", HTTPMethod.HTTP_GET, "")
             ' Backslashes are removed before the address is taken, so "\/" becomes "/".
             Dim Flv = GetRegExp_Url(GetRegExp(Html, "files.*id.*flv").Replace("\", ""))
             If Flv <> "" Then

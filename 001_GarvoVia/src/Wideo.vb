@@ -32,10 +32,10 @@ Module Wideo
 
             If Type = FromType.Download Then
                 If ShowImage Then
-                    Dim RegExp = GetRegExp_Url(GetRegExp(Html, "image_src.*jpg"))
-                    If RegExp <> "" Then
-                        INI.VideoImageUrl = RegExp
-                        INI.VideoImage = Getimage(RegExp)
+                    Dim ImageUrl = GetRegExp_Url(GetRegExp(Html, "image_src.*jpg"))
+                    If ImageUrl <> "" Then
+                        INI.VideoImageUrl = ImageUrl
+                        INI.VideoImage = Getimage(ImageUrl)
                     End If
                 End If
                 Dim Name = GetTitle(Html, "<title>.*</title>").ToString.Replace(",", " ").Trim
@@ -60,10 +60,10 @@ Module Wideo
             xml.Load(GetStream(Html))
             Dim xn = xml.SelectSingleNode("/kewego_response/message")
             ' A missing message or token element throws, and the catch sets the status.
-            Dim p_a_t = xn("player_app_token").InnerText.Trim
+            Dim playerAppToken = xn("player_app_token").InnerText.Trim
             ' host_url is sent already percent-encoded and ends with the first seven characters of
             ' vid, or all of a shorter vid.
-            Dim data_getStreamURL = "appToken=" & p_a_t & "&sig=" & vid & "&mode=internal&host%5Furl=http%3A%2F%2Fwww%2Ewideo%2Efr%2Fvideo%2F" & Left(vid, 7)
+            Dim data_getStreamURL = "appToken=" & playerAppToken & "&sig=" & vid & "&mode=internal&host%5Furl=http%3A%2F%2Fwww%2Ewideo%2Efr%2Fvideo%2F" & Left(vid, 7)
             Html = Send("http://api.kewego.com/video/getStreamURL/", data_getStreamURL, HTTPMethod.HTTP_POST, "")
 
             ' The same document is reused, and Load replaces its previous content.

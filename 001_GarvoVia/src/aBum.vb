@@ -7,9 +7,9 @@ Module aBum
         Dim videoinfo As New VideoInfo
         Try
             Dim id As String = ""
-            For Each ss As String In Url.Split("/")
-                If IsNumeric(ss) Then
-                    id = ss
+            For Each part As String In Url.Split("/")
+                If IsNumeric(part) Then
+                    id = part
                     Exit For
                 End If
             Next

@@ -9,9 +9,9 @@ Module aniBoom
             Dim html As String = EasyHttp.Send(Url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
             Dim urllist() As String = Url.Split("/")
             Dim id As String = ""
-            For Each uu As String In urllist
-                If IsNumeric(uu) Then
-                    id = uu.Trim
+            For Each part As String In urllist
+                If IsNumeric(part) Then
+                    id = part.Trim
                     Exit For
                 End If
             Next

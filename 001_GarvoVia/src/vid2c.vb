@@ -27,14 +27,14 @@ Module vid2c
                     VideoInfo.VideoTitle = title
                 End If
                 If ShowImage = True Then
-                    Dim vid, url_img_array() As String, url_img_author As String
+                    Dim vid, url_parts() As String, url_part As String
                     vid = ""
-                    url_img_array = Url.Split("/")
+                    url_parts = Url.Split("/")
                     ' The last all-numeric path segment is taken as the video id, so
                     ' .../video/4567/name gives 4567. With no numeric segment, vid stays empty.
-                    For Each url_img_author In url_img_array
-                        If IsNumeric(url_img_author) Then
-                            vid = url_img_author
+                    For Each url_part In url_parts
+                        If IsNumeric(url_part) Then
+                            vid = url_part
                         End If
                     Next
                     url_img = "http://www.vid2c.com/thumb/1_" + vid + ".jpg"

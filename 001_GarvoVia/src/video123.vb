@@ -15,9 +15,9 @@ Module video123
                 INI.Status = Html
                 Return INI
             End If
-            Dim Regexp = GetRegExp(Html, "MovieID.=.*")
+            Dim MovieIdLine = GetRegExp(Html, "MovieID.=.*")
             ' The quoted value after "MovieID =", with the quotes removed, is the movie ID.
-            Dim vmID = GetRegExp(Regexp, """.*""").Replace("""", "")
+            Dim vmID = GetRegExp(MovieIdLine, """.*""").Replace("""", "")
             Dim url1 = "http://www.123video.nl/initialize_player_v3.asp"
             ' memberid 0 and cnt 1 are always sent as fixed values.
             Dim data = "<movie><id>" & vmID & "</id><memberid>0</memberid><cnt>1</cnt></movie>"

@@ -16,15 +16,15 @@ Module vimby
                 Return INI
             End If
             'so.addParam('FlashVars', 'p_nPlayerPage=5&p_nMode=1&p_nID=68168&p_nCategoryID=114&p_nRegionID=&p_bPaging=1');
-            Dim RegExp = GetRegExp(Html, "so.addParam.*flashvars.*Page.*ID.*").Replace("'", "")
-            If RegExp <> "" Then
-                RegExp = RegExp.Substring(RegExp.LastIndexOf(",") + 1).Trim
+            Dim FlashVars = GetRegExp(Html, "so.addParam.*flashvars.*Page.*ID.*").Replace("'", "")
+            If FlashVars <> "" Then
+                FlashVars = FlashVars.Substring(FlashVars.LastIndexOf(",") + 1).Trim
             Else
                 INI.Status = ErrorMsg
                 Return INI
             End If
             Dim ID = "", p_nPlayerPage = "", Flv = "", p_nCategoryID = "", p_nRegionID = ""
-            For Each s In RegExp.Split("&")
+            For Each s In FlashVars.Split("&")
                 If s.StartsWith("p_nPlayerPage") Then p_nPlayerPage = s.Substring(s.IndexOf("=") + 1).Trim
                 If s.StartsWith("p_nID") Then ID = s.Substring(s.IndexOf("=") + 1).Trim
                 If s.StartsWith("p_nCategoryID") Then p_nCategoryID = s.Substring(s.IndexOf("=") + 1).Trim

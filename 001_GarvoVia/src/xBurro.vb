@@ -1,7 +1,7 @@
 Module xBurro
     Function getInfo(ByVal Url As String, Optional ByVal Type As FromType = FromType.Download) As VideoInfo
 
-        Dim VideoUrl, html, UrlITo As String
+        Dim VideoUrl, html, url_img As String
         Dim VideoInfo As New VideoInfo
 
         Try
@@ -18,7 +18,7 @@ Module xBurro
             End If
 
             VideoUrl = ""
-            UrlITo = ""
+            url_img = ""
 
             If Type = FromType.Download Then
                 Dim title As String
@@ -29,9 +29,9 @@ Module xBurro
                 If ShowImage = True Then
                     ' The lazy .*? stops at the first comma after http, and GetRegExp_Url then
                     ' pulls out the address used as the thumbnail.
-                    UrlITo = GetRegExp_Url(GetRegExp(html, "playlist.*http.*?,"))
-                    VideoInfo.VideoImageUrl = UrlITo
-                    VideoInfo.VideoImage = GetImage(UrlITo)
+                    url_img = GetRegExp_Url(GetRegExp(html, "playlist.*http.*?,"))
+                    VideoInfo.VideoImageUrl = url_img
+                    VideoInfo.VideoImage = GetImage(url_img)
 
                 End If
             End If
