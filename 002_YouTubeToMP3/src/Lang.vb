@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Holds every interface string in English by default. ReadLanguage overwrites them from an
 ''' embedded XML file, so these values remain whenever no language has been loaded or loading stops
@@ -152,8 +150,7 @@ Module Lang
             ' The name has to match the embedded resource exactly, for example
             ' "YouTube_To_MP3.French.xml". If no resource matches, the stream is Nothing and Load
             ' throws into the Catch below.
-            Dim x As Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("YouTube_To_MP3." & LanguageName & ".xml")
-            xDoc.Load(x)
+            xDoc.Load(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("YouTube_To_MP3." & LanguageName & ".xml"))
 
             Dim xNode As Xml.XmlNode
 

@@ -148,8 +148,7 @@ Public Class MyPlayer
                 End If
             End If
 
-            Dim Text1 As String = Format(h, "00") & ":" & Format(m, "00") & ":" & Format(s, "00")
-            Return Text1
+            Return Format(h, "00") & ":" & Format(m, "00") & ":" & Format(s, "00")
         Catch ex As Exception
         End Try
     End Function

@@ -123,7 +123,7 @@ Class VideoConvert
 
         Try
             If Not String.IsNullOrEmpty(outLine.Data) Then
-                Dim aStr As String = outLine.Data.ToString
+                Dim aStr As String = outLine.Data
                 If aStr.StartsWith("frame") _
                                         Or aStr.StartsWith("size") _
                                         Or aStr.StartsWith("Could") _

@@ -240,7 +240,7 @@ Public Class VideoDownload
                     If _totalBytes >= VideoTotalBytes Then
                         Exit While
                     Else
-                        CurByte = ReadFromRes.Read(byteBuf, 0, CLng(byteBuf.Length))
+                        CurByte = ReadFromRes.Read(byteBuf, 0, byteBuf.Length)
                     End If
                 Catch ex As Exception
                     ShowStatus(DownloadStatus.Error)

@@ -100,7 +100,7 @@ Partial Public Class frmMain
                 ' same point of the form under the cursor, e.g. cursor at (500,300) with offset
                 ' (20,10) puts the form at (480,290).
                 Dim p As Point = Sender.findform.MousePosition
-                p.Offset(-CInt(mouse_offset.X), -CInt(mouse_offset.Y))
+                p.Offset(-mouse_offset.X, -mouse_offset.Y)
                 Me.Location = p
             End If
         Catch ex As Exception
@@ -547,8 +547,6 @@ Partial Public Class frmMain
 
     Sub _AddLocalFile(ByVal fileName As String)
         Try
-            Dim lv As ListView = ListView_Download
-
             If func.Config_ConvertAdvDontAskMe = False Then
                 With frmAdv
                     .ShowDialog()
@@ -562,12 +560,11 @@ Partial Public Class frmMain
                 End With
             End If
 
-            Dim t As String = IO.Path.GetFileNameWithoutExtension(fileName)
-            Dim i As MyListviewItem = New MyListviewItem(t)
+            Dim i As MyListviewItem = New MyListviewItem(IO.Path.GetFileNameWithoutExtension(fileName))
             ' FullName must be set before the converter is created from the item.
             i.FullName = fileName
 
-            With lv
+            With ListView_Download
                 .BeginUpdate()
                 .Items.AddRange(New ListViewItem() {i})
                 .EndUpdate()

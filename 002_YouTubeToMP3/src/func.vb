@@ -239,8 +239,7 @@ Module func
     ''' </summary>
     Public Function myMsgBoxYesNo(Optional ByVal Prompt As String = "") As Boolean
         Try
-            Dim fmr As frmConfirmationYesNo = frmConfirmationYesNo
-            With fmr
+            With frmConfirmationYesNo
                 If Prompt <> "" Then
                     .Prompt = Prompt
                 End If
