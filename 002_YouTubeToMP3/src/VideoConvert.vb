@@ -123,15 +123,15 @@ Class VideoConvert
 
         Try
             If Not String.IsNullOrEmpty(outLine.Data) Then
-                Dim aStr As String = outLine.Data
-                If aStr.StartsWith("frame") _
-                                        Or aStr.StartsWith("size") _
-                                        Or aStr.StartsWith("Could") _
-                                        Or aStr.StartsWith("video") _
-                                        Or aStr.StartsWith("Unknown") Then
-                    If aStr.StartsWith("frame") Or aStr.StartsWith("size") Then
+                Dim line As String = outLine.Data
+                If line.StartsWith("frame") _
+                                        Or line.StartsWith("size") _
+                                        Or line.StartsWith("Could") _
+                                        Or line.StartsWith("video") _
+                                        Or line.StartsWith("Unknown") Then
+                    If line.StartsWith("frame") Or line.StartsWith("size") Then
                         VideoConvertStatus = ConvertStatus.Converting
-                    ElseIf aStr.StartsWith("video") Then
+                    ElseIf line.StartsWith("video") Then
                         VideoConvertStatus = ConvertStatus.Complete
                     Else
                         VideoConvertStatus = ConvertStatus.Error

@@ -270,12 +270,12 @@ Public Class VideoDownload
         DownloadLog &= Now() & "  " & content & vbCrLf
     End Sub
 
-    Private Sub ShowStatus(ByVal _s As DownloadStatus)
-        VideoDownloadStatus = _s
+    Private Sub ShowStatus(ByVal status As DownloadStatus)
+        VideoDownloadStatus = status
 
         ' Error and Complete also record the URL through func.RP. Each exit path raises Error at
         ' most once.
-        Select Case _s
+        Select Case status
             Case DownloadStatus.Error
                 func.RP.DownloadErrorUrl_Add(_downloadURL)
 

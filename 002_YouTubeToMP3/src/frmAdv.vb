@@ -98,16 +98,16 @@ Public Class frmAdv
     ''' Returns the first comma-separated entry, e.g. "128,192,256" gives "128".
     ''' </summary>
     Function mySplit(ByVal value As String) As String
-        Dim mary As Object = Split(value, ",")
-        Return mary(0)
+        Dim parts As Object = Split(value, ",")
+        Return parts(0)
     End Function
 
     Sub myInit(ByVal cbb As ComboBox, ByVal str As String)
         Try
-            Dim mary As Object = Split(str, ",")
+            Dim parts As Object = Split(str, ",")
             Dim i As Short
-            For i = 0 To UBound(mary)
-                cbb.Items.Add(mary(i))
+            For i = 0 To UBound(parts)
+                cbb.Items.Add(parts(i))
             Next
         Catch ex As Exception
             Log(ex.ToString, True)

@@ -115,14 +115,14 @@ Partial Public Class frmMain
         Try
             Dim filedir As String = func.Path_DownloadTempDirectory
             If IO.Directory.Exists(filedir) Then
-                Dim GetFileName() As String = IO.Directory.GetFiles(filedir)
+                Dim fileNames() As String = IO.Directory.GetFiles(filedir)
 
-                For Each g In GetFileName
+                For Each filePath In fileNames
                     Try
                         ' Each file has its own Try, so one locked file does not stop the rest
                         ' from being deleted. Only files at the top level of the directory are
                         ' touched.
-                        IO.File.Delete(g)
+                        IO.File.Delete(filePath)
                     Catch ex As Exception
 
                     End Try
@@ -451,8 +451,8 @@ Partial Public Class frmMain
             With ListView_Download
 
                 .BeginUpdate()
-                For Each i As MyListviewItem In .SelectedItems
-                    .Items.Remove(i)
+                For Each item As MyListviewItem In .SelectedItems
+                    .Items.Remove(item)
                 Next
                 .EndUpdate()
 
@@ -560,16 +560,16 @@ Partial Public Class frmMain
                 End With
             End If
 
-            Dim i As MyListviewItem = New MyListviewItem(IO.Path.GetFileNameWithoutExtension(fileName))
+            Dim item As MyListviewItem = New MyListviewItem(IO.Path.GetFileNameWithoutExtension(fileName))
             ' FullName must be set before the converter is created from the item.
-            i.FullName = fileName
+            item.FullName = fileName
 
             With ListView_Download
                 .BeginUpdate()
-                .Items.AddRange(New ListViewItem() {i})
+                .Items.AddRange(New ListViewItem() {item})
                 .EndUpdate()
 
-                Dim co As VideoConvert = New VideoConvert(i)
+                Dim co As VideoConvert = New VideoConvert(item)
                 ' Conversion runs off the UI thread. This is a foreground thread, so it would keep
                 ' the process alive without the End in AppExit.
                 Dim thread As Threading.Thread = New Threading.Thread(AddressOf co.StartConvert)
