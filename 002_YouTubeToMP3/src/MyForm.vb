@@ -40,10 +40,10 @@ Public Class MyForm
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Panel_Top.MouseDown, AddressOf frmMain_MouseDown
+        AddHandler Panel_Top.MouseDown, AddressOf Panel_Top_MouseDown
     End Sub
 
-    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel_Top_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Try
             ismove = True
             mouse_offset = New Point(MousePosition.X - _form.Left, MousePosition.Y - _form.Top)
@@ -51,11 +51,11 @@ Public Class MyForm
         End Try
     End Sub
 
-    Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseUp
+    Private Sub Panel_Top_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel_Top.MouseUp
         ismove = False
     End Sub
 
-    Private Sub frmMain_MouseMove(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Panel_Top.MouseMove
+    Private Sub Panel_Top_MouseMove(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Panel_Top.MouseMove
         Dim point As Point
         ' Any exception while moving, including when Form was never assigned, is swallowed and the
         ' form stays where it is.

@@ -28,21 +28,21 @@ Public Class UC_Start_Button
         RaiseEvent MyClick(sender, e)
     End Sub
 
-    Private Sub UC_Button_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, PictureBoxLeft.MouseDown, PictureBoxRight.MouseDown, lblTitle.MouseDown, PanelBG.MouseDown
+    Private Sub UC_Start_Button_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, PictureBoxLeft.MouseDown, PictureBoxRight.MouseDown, lblTitle.MouseDown, PanelBG.MouseDown
         PictureBoxLeft.Image = My.Resources.btn_down_left
         PictureBoxRight.Image = My.Resources.btn_down_right
         PanelBG.BackgroundImage = My.Resources.btn_down_bg
         lblTitle.ForeColor = Color.FromArgb(189, 189, 189)
     End Sub
 
-    Private Sub UC_Button_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, PictureBoxLeft.MouseEnter, PictureBoxRight.MouseEnter, lblTitle.MouseEnter, PanelBG.MouseEnter
+    Private Sub UC_Start_Button_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, PictureBoxLeft.MouseEnter, PictureBoxRight.MouseEnter, lblTitle.MouseEnter, PanelBG.MouseEnter
         PictureBoxLeft.Image = My.Resources.btn_enter_left
         PictureBoxRight.Image = My.Resources.btn_enter_right
         PanelBG.BackgroundImage = My.Resources.btn_enter_bg
         lblTitle.ForeColor = Color.FromArgb(223, 223, 223)
     End Sub
 
-    Private Sub UC_Button_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave, PictureBoxLeft.MouseLeave, PictureBoxRight.MouseLeave, lblTitle.MouseLeave, PanelBG.MouseLeave
+    Private Sub UC_Start_Button_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave, PictureBoxLeft.MouseLeave, PictureBoxRight.MouseLeave, lblTitle.MouseLeave, PanelBG.MouseLeave
         PictureBoxLeft.Image = My.Resources.btn_normal_left
         PictureBoxRight.Image = My.Resources.btn_normal_right
         PanelBG.BackgroundImage = My.Resources.btn_normal_bg
@@ -53,7 +53,7 @@ Public Class UC_Start_Button
     ''' Releasing the mouse restores the normal look, not the hover look, even while the pointer
     ''' stays over the button.
     ''' </summary>
-    Private Sub UC_Button_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, PictureBoxLeft.MouseUp, PictureBoxRight.MouseUp, lblTitle.MouseUp, PanelBG.MouseUp
+    Private Sub UC_Start_Button_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, PictureBoxLeft.MouseUp, PictureBoxRight.MouseUp, lblTitle.MouseUp, PanelBG.MouseUp
         PictureBoxLeft.Image = My.Resources.btn_normal_left
         PictureBoxRight.Image = My.Resources.btn_normal_right
         PanelBG.BackgroundImage = My.Resources.btn_normal_bg

@@ -6,7 +6,7 @@ Public Class frmCloseAction
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCloseAction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Beep()
 
         ' The designer checks rbMinimize by default, so this makes the dialog open on the saved

@@ -34,11 +34,11 @@ Public Class frmConfirmationOKonly
     ''' No DialogResult is set here, so ShowDialog callers cannot tell this button from any other
     ''' close.
     ''' </summary>
-    Private Sub btnYES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.MyClick
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.MyClick
         Me.Close()
     End Sub
 
-    Private Sub frmConfirmationUpdateNewest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConfirmationOKonly_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Beep()
     End Sub
 End Class
