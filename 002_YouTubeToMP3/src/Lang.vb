@@ -341,8 +341,8 @@ Module Lang
 
                 ' Column 0 of ListView_Download is not touched here and keeps its designer text.
                 With .ListView_Download
-                    .Columns(1).Text = listFileName
-                    .Columns(2).Text = listPorgress
+                    .Columns(Position_Download.FileName).Text = listFileName
+                    .Columns(Position_Download.Progress).Text = listPorgress
                 End With
 
 

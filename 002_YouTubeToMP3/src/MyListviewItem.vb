@@ -46,7 +46,7 @@ Public Class MyListviewItem
         Set(ByVal value As Double)
             _videoTotalBytes = value
             ' Resets the shown downloaded part to 0 whenever a new total arrives.
-            Me.SubItems(2).Text = "0kib  / " + func.Format_Output_Size(value, 1)
+            Me.SubItems(Position_Download.Progress).Text = "0kib  / " + func.Format_Output_Size(value, 1)
         End Set
     End Property
 
@@ -58,7 +58,7 @@ Public Class MyListviewItem
             _downloadTotalBytes = value
             ' Reads VideoTotalBytes, so set the total first or the right side shows a formatted
             ' zero.
-            Me.SubItems(2).Text = func.Format_Output_Size(value, 1) + " / " + func.Format_Output_Size(Me.VideoTotalBytes, 1)
+            Me.SubItems(Position_Download.Progress).Text = func.Format_Output_Size(value, 1) + " / " + func.Format_Output_Size(Me.VideoTotalBytes, 1)
         End Set
     End Property
 
@@ -72,7 +72,7 @@ Public Class MyListviewItem
             ' ImageIndex takes the enum's numeric value, so both status enums must keep the same
             ' order as the image list.
             Me.ImageIndex = value
-            With Me.SubItems(2)
+            With Me.SubItems(Position_Download.Progress)
                 Select Case value
                     Case ConvertStatus.Error
                         .Text = Lang.sError
@@ -97,7 +97,7 @@ Public Class MyListviewItem
         Set(ByVal value As DownloadStatus)
             _download_status = value
             Me.ImageIndex = value
-            With Me.SubItems(2)
+            With Me.SubItems(Position_Download.Progress)
                 Select Case value
                     ' Other values leave SubItems(2) unchanged, such as the byte progress text.
                     Case DownloadStatus.Requesting
@@ -127,7 +127,7 @@ Public Class MyListviewItem
         Set(ByVal value As String)
             ' Trimmed when stored but shown untrimmed; Nothing throws at Trim.
             _title = value.Trim
-            Me.SubItems(1).Text = value
+            Me.SubItems(Position_Download.FileName).Text = value
         End Set
     End Property
 
